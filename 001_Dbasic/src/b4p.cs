@@ -77,9 +77,9 @@ namespace Dbasic {
 				dateFormat = "MM/dd/yyyy";
 				timeFormat = "HH:mm";
 				tdRunning = System.Threading.Thread.CurrentThread;
-				// CodeBase can give a path with a six-character file:\ prefix, which is removed
-				// below so that Path.Combine yields a plain path.
-				b4pdir = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase);
+				// Location gives the program folder as a plain path for Path.Combine; a path with a
+				// six-character file:\ prefix would still be trimmed below.
+				b4pdir = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location);
 				cPPC = "true";
 				// Only a prefixed path is trimmed; any other path is used as it is, and cPPC stays
 				// "true".

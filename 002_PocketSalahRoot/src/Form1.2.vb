@@ -132,9 +132,9 @@ Partial Public Class Form1
     Private Sub Button5_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Try
             Dim Location_Flag As String
-            ' The folder comes from the assembly's CodeBase and is shown to the user before the
+            ' The folder comes from the assembly's Location and is shown to the user before the
             ' export starts.
-            Dim targetdir As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase)
+            Dim targetdir As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location)
             ' The export waits until this notice is dismissed.
             MessageBox.Show("Pocket_Salah_Annual.txt file going to be created for (" & Button8.Text & ") location, the file will be located at (" & targetdir & ")", "Note", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
             Cursor.Current = Cursors.WaitCursor
@@ -460,7 +460,7 @@ Partial Public Class Form1
             ' deleted.
             MessageBox.Show("Please make sure that you have entered all needed information correctly, latitude, longitude, altitude, location name, and GMT time difference.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
-            File.Delete(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase) & "\Pocket_Salah.brth")
+            File.Delete(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) & "\Pocket_Salah.brth")
 
         End Try
     End Sub

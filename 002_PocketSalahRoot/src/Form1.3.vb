@@ -67,7 +67,7 @@ Partial Public Class Form1
         Try
             ' The annual file is looked for in the folder of the running executable, not the
             ' working directory.
-            Dim CurrentDirectory = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName().CodeBase)
+            Dim CurrentDirectory = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
             If (File.Exists(CurrentDirectory + "\Pocket_Salah_Annual.txt") = False) Then
                 MessageBox.Show("You need to create the annual txt file for the desired location, before using (Pocket Salah Calendar), please select the desired location then go to ANNUAL TAB to create Pocket_Salah_Annual.txt file", "Note", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 Return

@@ -508,7 +508,7 @@ Partial Module Module1
             Dim appPath As String
             appPath = System.IO.Path.GetDirectoryName( _
                                               System.Reflection. _
-                                              Assembly.GetExecutingAssembly.GetName().CodeBase)
+                                              Assembly.GetExecutingAssembly.Location)
 
 
             Dim _FileName As String
@@ -520,7 +520,7 @@ Partial Module Module1
                 Dim LogProcs As New Process()
                 LogProcs.StartInfo.FileName = System.IO.Path.GetDirectoryName( _
                                               System.Reflection. _
-                                              Assembly.GetExecutingAssembly.GetName().CodeBase) + _
+                                              Assembly.GetExecutingAssembly.Location) + _
                                               "\KeepAlive.exe"
                 LogProcs.StartInfo.Arguments = " "
                 LogProcs.Start()
@@ -539,7 +539,7 @@ Partial Module Module1
             Dim appPath As String
             appPath = System.IO.Path.GetDirectoryName( _
                                               System.Reflection. _
-                                              Assembly.GetExecutingAssembly.GetName().CodeBase)
+                                              Assembly.GetExecutingAssembly.Location)
 
 
             Dim _FileName As String
@@ -564,7 +564,7 @@ Partial Module Module1
             Dim appPath As String
             appPath = System.IO.Path.GetDirectoryName( _
                                               System.Reflection. _
-                                              Assembly.GetExecutingAssembly.GetName().CodeBase)
+                                              Assembly.GetExecutingAssembly.Location)
             Dim _FileName As String
             _FileName = appPath + "\Pocket_Salah_Prop.brth"
             If System.IO.File.Exists(_FileName) = False Then
@@ -575,7 +575,7 @@ Partial Module Module1
             Dim S As String
             SR = System.IO.File.OpenText(System.IO.Path.GetDirectoryName( _
                                               System.Reflection. _
-                                              Assembly.GetExecutingAssembly.GetName().CodeBase) + "\Pocket_Salah_Prop.brth")
+                                              Assembly.GetExecutingAssembly.Location) + "\Pocket_Salah_Prop.brth")
             S = SR.ReadLine()
 
             ' Only a file whose first line is V2.9 is read. Any other first line, including an
@@ -610,7 +610,7 @@ Partial Module Module1
                 SR.Close()
                 System.IO.File.Delete(System.IO.Path.GetDirectoryName( _
                                               System.Reflection. _
-                                              Assembly.GetExecutingAssembly.GetName().CodeBase) + "\Pocket_Salah_Prop.brth")
+                                              Assembly.GetExecutingAssembly.Location) + "\Pocket_Salah_Prop.brth")
             End If
         Catch ex As Exception
         End Try

@@ -155,7 +155,7 @@ Partial Module Module1
             Dim writ_s1 As StreamWriter
             Dim place_name As String = Form1.TextBox4.Text
             Dim utc As String = Form1.ComboBox1.Text
-            Dim p_file_name As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName.CodeBase) + "\Pocket_Salah.brth"
+            Dim p_file_name As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\Pocket_Salah.brth"
 
             Dim tlat As String
             Dim tlong As String
@@ -167,14 +167,14 @@ Partial Module Module1
             If Not File.Exists(p_file_name) Then
                 Dim sw As StreamWriter
 
-                sw = File.CreateText(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName.CodeBase) + "\Pocket_Salah.brth")
+                sw = File.CreateText(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\Pocket_Salah.brth")
                 sw.Close()
             End If
 
             ' Old records and the new one go to a temp file first. The list file is only replaced
             ' after every line has been written.
-            writ_s1 = File.CreateText(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName.CodeBase) + "\bkb1.bslh")
-            read_s1 = File.OpenText(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName.CodeBase) + "\Pocket_Salah.brth")
+            writ_s1 = File.CreateText(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\bkb1.bslh")
+            read_s1 = File.OpenText(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\Pocket_Salah.brth")
             'read the old locations first
             While read_s1.Peek <> -1
                 ' Each saved location is six lines: latitude, longitude, altitude, name, time zone
@@ -193,7 +193,7 @@ Partial Module Module1
                     ' skips the cleanup further down and would leave bkb1.bslh open and on disk.
                     read_s1.Close()
                     writ_s1.Close()
-                    File.Delete(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName.CodeBase) + "\bkb1.bslh")
+                    File.Delete(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\bkb1.bslh")
                     MessageBox.Show("Location: " & temp_place_name & " is already exist, please chose different name", "Error", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
                     Form1.Label14.Text = "Lat."
@@ -223,10 +223,10 @@ Partial Module Module1
             ' The writer is closed before the copy so that all lines are flushed to bkb1.bslh.
             writ_s1.Close()
             'remove the old list file.
-            File.Delete(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName.CodeBase) + "\Pocket_Salah.brth")
+            File.Delete(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\Pocket_Salah.brth")
             'copy the temp file to the actual location list and remove it.
-            File.Copy(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName.CodeBase) + "\bkb1.bslh", System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName.CodeBase) + "\Pocket_Salah.brth")
-            File.Delete(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName.CodeBase) + "\bkb1.bslh")
+            File.Copy(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\bkb1.bslh", System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\Pocket_Salah.brth")
+            File.Delete(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\bkb1.bslh")
 
             'update the location combobox.
             Add_Saved_Locations()
@@ -250,14 +250,14 @@ Partial Module Module1
             Dim utc As String
             Dim place_name As String
             Dim temp As String
-            Dim filename As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName.CodeBase) + "\Pocket_Salah.brth"
+            Dim filename As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\Pocket_Salah.brth"
             Dim result As Boolean = File.Exists(filename)
             ' With no list file, the combobox holds only the built-in items.
             If result = False Then
                 Exit Sub
             End If
             Dim read_s As StreamReader
-            read_s = File.OpenText(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName.CodeBase) + "\Pocket_Salah.brth")
+            read_s = File.OpenText(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\Pocket_Salah.brth")
             ' Starts at 6 and is raised before the checks, so the first saved record gives 7 and
             ' sets Button7. That record sits at combobox index 6, right after the six built-in
             ' items.
@@ -315,11 +315,11 @@ Partial Module Module1
             Dim utc As String
             Dim place_name As String
             Dim temp As String
-            Dim filename As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName.CodeBase) + "\Pocket_Salah.brth"
+            Dim filename As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\Pocket_Salah.brth"
             Dim result As Boolean = File.Exists(filename)
             If result = True Then
                 Dim read_s As StreamReader
-                read_s = File.OpenText(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName.CodeBase) + "\Pocket_Salah.brth")
+                read_s = File.OpenText(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\Pocket_Salah.brth")
                 'loop through the saved locations
                 While read_s.Peek <> -1
                     lat = read_s.ReadLine()

@@ -15,7 +15,7 @@ Partial Module Module1
             Dim dont_delete As String = "No"
             Dim temp1, temp2, temp3, temp4, temp5 As String
             Dim folder As String = System.IO.Path.GetDirectoryName( _
-                        System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase)
+                        System.Reflection.Assembly.GetExecutingAssembly.Location)
             Loc = folder + "\" & "Pocket_Salah.brth"
 
             ' With no saved file, nothing the user added exists, so any selection counts as built

@@ -120,14 +120,14 @@ Partial Module Module1
             Dim objStreamWriter As System.IO.StreamWriter
             Dim fullpath As String
             fullpath = System.IO.Path.GetDirectoryName( _
-              System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase) _
+              System.Reflection.Assembly.GetExecutingAssembly.Location) _
               & "\Pocket_Salah_Annual.txt"
 
             ' Any earlier file is removed so each run writes the whole year from an empty file.
             If System.IO.File.Exists(fullpath) = False Then
             Else
                 System.IO.File.Delete(System.IO.Path.GetDirectoryName( _
-                 System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase) _
+                 System.Reflection.Assembly.GetExecutingAssembly.Location) _
                     & "\Pocket_Salah_Annual.txt")
 
             End If
@@ -135,7 +135,7 @@ Partial Module Module1
 
             objStreamWriter = System.IO.File.CreateText( _
             System.IO.Path.GetDirectoryName( _
-            System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase) _
+            System.Reflection.Assembly.GetExecutingAssembly.Location) _
             & "\Pocket_Salah_Annual.txt")
 
 
@@ -362,14 +362,14 @@ Partial Module Module1
             Dim objStreamWriter As System.IO.StreamWriter
             Dim fullpath As String
             fullpath = System.IO.Path.GetDirectoryName( _
-                System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase) _
+                System.Reflection.Assembly.GetExecutingAssembly.Location) _
                 & "\Pocket_Salah_Prop.brth"
 
             If System.IO.File.Exists(fullpath) = False Then
             Else
 
                 System.IO.File.Delete(System.IO.Path.GetDirectoryName( _
-                  System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase) _
+                  System.Reflection.Assembly.GetExecutingAssembly.Location) _
                   & "\Pocket_Salah_Prop.brth")
 
             End If
@@ -380,7 +380,7 @@ Partial Module Module1
             ' Load_Properties checks before reading anything else.
             objStreamWriter = System.IO.File.CreateText( _
             System.IO.Path.GetDirectoryName( _
-            System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase) _
+            System.Reflection.Assembly.GetExecutingAssembly.Location) _
             & "\Pocket_Salah_Prop.brth")
 
             'Write properties values
@@ -429,7 +429,7 @@ Partial Module Module1
 
             Dim fullpath As String
             fullpath = System.IO.Path.GetDirectoryName( _
-              System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase) _
+              System.Reflection.Assembly.GetExecutingAssembly.Location) _
               & "\Pocket_Salah_Prop.brth"
 
             ' With no settings file, the form keeps whatever values it already has.
@@ -440,7 +440,7 @@ Partial Module Module1
             Dim objStreamReader As System.IO.StreamReader
             objStreamReader = System.IO.File.OpenText( _
               System.IO.Path.GetDirectoryName( _
-              System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase) _
+              System.Reflection.Assembly.GetExecutingAssembly.Location) _
               & "\Pocket_Salah_Prop.brth")
 
             Version = objStreamReader.ReadLine()
@@ -525,7 +525,7 @@ Partial Module Module1
                 objStreamReader.Close()
 
                 System.IO.File.Delete(System.IO.Path.GetDirectoryName( _
-                  System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase) _
+                  System.Reflection.Assembly.GetExecutingAssembly.Location) _
                   & "\Pocket_Salah_Prop.brth")
             End If
 

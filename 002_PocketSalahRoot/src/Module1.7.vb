@@ -301,7 +301,7 @@ Partial Module Module1
 #Region "Start_External_Program"
     ''' <summary>
     ''' Closes the GPS port if it is open, then exits and starts Pocket_Salah_Calendar.exe from the
-    ''' directory of the executing assembly's CodeBase.
+    ''' directory of the executing assembly's Location.
     ''' </summary>
     Public Sub Start_External_Program()
         Try
@@ -316,7 +316,7 @@ Partial Module Module1
             ' calendar starts afterwards.
             Application.Exit()
             Dim start_a_program_with_args = New Process()
-            start_a_program_with_args.StartInfo.FileName = IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase) & "\Pocket_Salah_Calendar.exe"
+            start_a_program_with_args.StartInfo.FileName = IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) & "\Pocket_Salah_Calendar.exe"
             start_a_program_with_args.StartInfo.Arguments = " "
             start_a_program_with_args.Start()
         Catch ex As Exception

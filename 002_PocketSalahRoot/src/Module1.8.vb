@@ -211,14 +211,14 @@ Partial Module Module1
 
             Dim newFile As StreamWriter
 
-            Dim idPath As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase) + "\Pocket_Salah_Prop.brth"
+            Dim idPath As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\Pocket_Salah_Prop.brth"
 
             If System.IO.File.Exists(idPath) Then
 
-                newFile = System.IO.File.CreateText(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase) + "\bkb2.bslh")
+                newFile = System.IO.File.CreateText(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\bkb2.bslh")
 
 
-                file = System.IO.File.OpenText(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase) + "\Pocket_Salah_Prop.brth")
+                file = System.IO.File.OpenText(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\Pocket_Salah_Prop.brth")
 
 
                 VALUE_1 = file.ReadLine()
@@ -270,11 +270,11 @@ Partial Module Module1
                 ' The new settings are written to the temporary file first and only then moved
                 ' over the original, so the original is never opened for reading and writing at
                 ' once.
-                System.IO.File.Delete(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase) + "\Pocket_Salah_Prop.brth")
+                System.IO.File.Delete(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\Pocket_Salah_Prop.brth")
 
-                System.IO.File.Copy(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase) + "\bkb2.bslh", System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase) + "\Pocket_Salah_Prop.brth")
+                System.IO.File.Copy(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\bkb2.bslh", System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\Pocket_Salah_Prop.brth")
 
-                System.IO.File.Delete(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase) + "\bkb2.bslh")
+                System.IO.File.Delete(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\bkb2.bslh")
 
             End If
 

@@ -1,0 +1,94 @@
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Runs Pocket Salah on one UI thread, started through its own My application as the program
+''' starts itself, and answers each message box it shows with the button the test names.
+''' </summary>
+Public Module App
+    Private ui As Thread
+    Private main As Form
+    ''' <summary>The button pressed on the next message boxes.</summary>
+    Public Answer As String = "OK"
+    ''' <summary>The text of every message box shown, in order.</summary>
+    Public ReadOnly Shown As New List(Of String)
+
+    Public ReadOnly Property Folder As String
+        Get
+            Return Path.GetDirectoryName(GetType(Pocket_Salah_Root.Form1).Assembly.Location)
+        End Get
+    End Property
+
+    Public ReadOnly Property Running As Boolean
+        Get
+            Return ui IsNot Nothing AndAlso ui.IsAlive
+        End Get
+    End Property
+
+    ''' <summary>Starts the program unless it runs, and waits for its main form.</summary>
+    Public Sub Start()
+        If Running AndAlso main IsNot Nothing Then Return
+        main = Nothing
+        ui = New Thread(AddressOf Run_Program)
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.IsBackground = True
+        ui.Start()
+        Dim until As Date = Now.AddSeconds(30)
+        While main Is Nothing AndAlso Now < until
+            Thread.Sleep(50)
+        End While
+        If main Is Nothing Then Throw New TimeoutException("Pocket Salah did not start")
+    End Sub
+
+    Private Sub Run_Program()
+        Dim watch As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler watch.Tick, AddressOf Watch_Tick
+        watch.Start()
+        Pocket_Salah_Root.My.MyApplication.Main(New String() {})
+    End Sub
+
+    Private Sub Watch_Tick(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In New ArrayList(Application.OpenForms)
+            If main Is Nothing AndAlso f.Name = "Form1" AndAlso f.Visible Then main = f
+            If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
+                SyncLock Shown
+                    Shown.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                End SyncLock
+                Dim pressed As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = Answer)
+                If pressed Is Nothing Then pressed = f.Controls.OfType(Of Button)().First()
+                pressed.PerformClick()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Runs the action on the program's UI thread, where its default instances live.</summary>
+    Public Sub Run(ByVal action As Action)
+        Start()
+        main.Invoke(action)
+    End Sub
+
+    Public Function Read(Of T)(ByVal value As Func(Of T)) As T
+        Start()
+        Return CType(main.Invoke(value), T)
+    End Function
+
+    ''' <summary>Clears the message boxes seen so far and sets the button for the next ones.</summary>
+    Public Sub Expect(ByVal button As String)
+        SyncLock Shown
+            Shown.Clear()
+        End SyncLock
+        Answer = button
+    End Sub
+
+    ''' <summary>Waits until the UI thread has ended, as it does when the program exits.</summary>
+    Public Function Ended() As Boolean
+        Return ui.Join(10000)
+    End Function
+
+    ''' <summary>Removes the files the program writes beside itself.</summary>
+    Public Sub Remove_Files()
+        For Each name As String In New String() {"Pocket_Salah.brth", "Pocket_Salah_Prop.brth", "Pocket_Salah_Annual.txt"}
+            File.Delete(Path.Combine(Folder, name))
+        Next
+    End Sub
+End Module
