@@ -1,5 +1,6 @@
 Imports System.Reflection
 Imports System.Threading
+Imports Program = Pocket_Salah_Root.My.MyProject
 
 ''' <summary>
 ''' Runs Pocket Salah on one UI thread, started through its own My application as the program
@@ -72,6 +73,11 @@ Public Module App
         Return CType(main.Invoke(value), T)
     End Function
 
+    ''' <summary>Clicks a control as the user does: its Click event runs its handler.</summary>
+    Public Sub Click(ByVal control As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, New Object() {EventArgs.Empty})
+    End Sub
+
     ''' <summary>Clears the message boxes seen so far and sets the button for the next ones.</summary>
     Public Sub Expect(ByVal button As String)
         SyncLock Shown
@@ -84,6 +90,45 @@ Public Module App
     Public Function Ended() As Boolean
         Return ui.Join(10000)
     End Function
+
+    ''' <summary>Raises a timer's Tick, as the running timer does.</summary>
+    Public Sub Tick(ByVal timer As Windows.Forms.Timer)
+        GetType(Windows.Forms.Timer).GetMethod("OnTick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(timer, New Object() {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Ends the running program through Application.Exit and starts it again.</summary>
+    Public Sub Restart()
+        If Running Then
+            Run(Sub() Application.Exit())
+            If Not Ended() Then Throw New TimeoutException("Pocket Salah did not end")
+        End If
+        Start()
+    End Sub
+
+    ''' <summary>The six times on the first page, Fajr to Isha.</summary>
+    Public Function Times() As String
+        Return Read(Function() String.Join(" ", Program.Forms.Form1.Label8.Text, Program.Forms.Form1.Label9.Text, Program.Forms.Form1.Label10.Text,
+                                           Program.Forms.Form1.Label11.Text, Program.Forms.Form1.Label12.Text, Program.Forms.Form1.Label13.Text))
+    End Function
+
+    ''' <summary>Champaign with the default method, Shafi, daylight saving from March to November, no
+    ''' Ramadhan adjustment, on the given date; no saved files.</summary>
+    Public Sub Champaign_On(ByVal day As Date)
+        Remove_Files()
+        Start()
+        Run(Sub()
+                Program.Forms.Form1.ComboBox2.SelectedIndex = 3
+                Program.Forms.Form1.RadioButton1.Checked = True
+                Program.Forms.Form1.RadioButton3.Checked = True
+                Program.Forms.Form1.RadioButton6.Checked = True
+                Program.Forms.Form1.DateTimePicker2.Value = New Date(day.Year, 3, 1)
+                Program.Forms.Form1.DateTimePicker3.Value = New Date(day.Year, 11, 1)
+                Pocket_Salah_Root.Module1.Add_Saved_Locations()
+                Program.Forms.Form1.ComboBox3.SelectedIndex = -1
+                Program.Forms.Form1.ComboBox3.SelectedIndex = 2
+                Program.Forms.Form1.DateTimePicker1.Value = day
+            End Sub)
+    End Sub
 
     ''' <summary>Removes the files the program writes beside itself.</summary>
     Public Sub Remove_Files()
