@@ -105,10 +105,19 @@ Public Module App
         Start()
     End Sub
 
+    ''' <summary>The program's main form, its default instance; read it on the UI thread.</summary>
+    Public Function Form1() As Pocket_Salah_Root.Form1
+        Return Program.Forms.Form1
+    End Function
+
+    Public Function Form4() As Pocket_Salah_Root.Form4
+        Return Program.Forms.Form4
+    End Function
+
     ''' <summary>The six times on the first page, Fajr to Isha.</summary>
     Public Function Times() As String
-        Return Read(Function() String.Join(" ", Program.Forms.Form1.Label8.Text, Program.Forms.Form1.Label9.Text, Program.Forms.Form1.Label10.Text,
-                                           Program.Forms.Form1.Label11.Text, Program.Forms.Form1.Label12.Text, Program.Forms.Form1.Label13.Text))
+        Return Read(Function() String.Join(" ", Form1().Label8.Text, Form1().Label9.Text, Form1().Label10.Text,
+                                           Form1().Label11.Text, Form1().Label12.Text, Form1().Label13.Text))
     End Function
 
     ''' <summary>Champaign with the default method, Shafi, daylight saving from March to November, no
@@ -117,16 +126,16 @@ Public Module App
         Remove_Files()
         Start()
         Run(Sub()
-                Program.Forms.Form1.ComboBox2.SelectedIndex = 3
-                Program.Forms.Form1.RadioButton1.Checked = True
-                Program.Forms.Form1.RadioButton3.Checked = True
-                Program.Forms.Form1.RadioButton6.Checked = True
-                Program.Forms.Form1.DateTimePicker2.Value = New Date(day.Year, 3, 1)
-                Program.Forms.Form1.DateTimePicker3.Value = New Date(day.Year, 11, 1)
+                Form1().ComboBox2.SelectedIndex = 3
+                Form1().RadioButton1.Checked = True
+                Form1().RadioButton3.Checked = True
+                Form1().RadioButton6.Checked = True
+                Form1().DateTimePicker2.Value = New Date(day.Year, 3, 1)
+                Form1().DateTimePicker3.Value = New Date(day.Year, 11, 1)
                 Pocket_Salah_Root.Module1.Add_Saved_Locations()
-                Program.Forms.Form1.ComboBox3.SelectedIndex = -1
-                Program.Forms.Form1.ComboBox3.SelectedIndex = 2
-                Program.Forms.Form1.DateTimePicker1.Value = day
+                Form1().ComboBox3.SelectedIndex = -1
+                Form1().ComboBox3.SelectedIndex = 2
+                Form1().DateTimePicker1.Value = day
             End Sub)
     End Sub
 

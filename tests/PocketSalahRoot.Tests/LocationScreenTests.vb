@@ -6,14 +6,6 @@ Imports Program = Pocket_Salah_Root.My.MyProject
 <Collection("Pocket Salah")>
 Public Class LocationScreenTests
 
-    Private Shared Function Form1() As Pocket_Salah_Root.Form1
-        Return Program.Forms.Form1
-    End Function
-
-    Private Shared Function Form4() As Pocket_Salah_Root.Form4
-        Return Program.Forms.Form4
-    End Function
-
     <Fact>
     Public Sub A_built_in_city_changes_the_coordinates_and_times_and_returns()
         App.Champaign_On(New Date(2026, 6, 21))

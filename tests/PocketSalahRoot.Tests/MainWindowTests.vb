@@ -7,10 +7,6 @@ Imports Program = Pocket_Salah_Root.My.MyProject
 <Collection("Pocket Salah")>
 Public Class MainWindowTests
 
-    Private Shared Function Form1() As Pocket_Salah_Root.Form1
-        Return Program.Forms.Form1
-    End Function
-
     <Fact>
     Public Sub Start_shows_todays_times_for_Champaign_with_clock_countdown_progress_and_qibla()
         App.Remove_Files()

@@ -1,4 +1,3 @@
-Imports Pocket_Salah_Root
 Imports Program = Pocket_Salah_Root.My.MyProject
 
 ''' <summary>
@@ -7,10 +6,6 @@ Imports Program = Pocket_Salah_Root.My.MyProject
 ''' </summary>
 <Collection("Pocket Salah")>
 Public Class RulesTests
-
-    Private Shared Function Form1() As Pocket_Salah_Root.Form1
-        Return Program.Forms.Form1
-    End Function
 
     ''' <summary>Minutes past 12 on the face of a clock.</summary>
     Private Shared Function Minutes(ByVal time As String) As Integer
@@ -25,7 +20,7 @@ Public Class RulesTests
                                 Form1().TextBox2.Text = "0"
                                 Return Enumerable.Range(0, 33).Select(Function(i)
                                                                           Form1().ComboBox1.SelectedIndex = i
-                                                                          Module1.Prayer_Time_Calculation()
+                                                                          Pocket_Salah_Root.Module1.Prayer_Time_Calculation()
                                                                           Return Form1().Label10.Text
                                                                       End Function).ToArray()
                             End Function)
@@ -44,7 +39,7 @@ Public Class RulesTests
                                      Form1().Label11.Text = "13:05"
                                      Form1().Label12.Text = "21:59"
                                      Form1().Label13.Text = "22:10"
-                                     Module1.Time_Correction_AM_PM()
+                                     Pocket_Salah_Root.Module1.Time_Correction_AM_PM()
                                      Return App.Times()
                                  End Function)
         Assert.Equal("00:07 AM 09:15 AM 12:30 PM 01:05 PM 09:59 PM 10:10 PM", corrected)
@@ -57,7 +52,7 @@ Public Class RulesTests
                                                                                                              Form1().ComboBox4.Text = m.Split(" "c)(0)
                                                                                                              Form1().ComboBox5.Text = m.Split(" "c)(1)
                                                                                                              Form1().ListBox1.Items.Clear()
-                                                                                                             Module1.Add_Monthly_Information()
+                                                                                                             Pocket_Salah_Root.Module1.Add_Monthly_Information()
                                                                                                              Return Form1().ListBox1.Items.Count \ 3
                                                                                                          End Function).ToArray())
         Assert.Equal({31, 28, 29, 29, 30, 31}, days)
@@ -87,11 +82,11 @@ Public Class RulesTests
                                  Form1().TextBox3.Text = "58"
                                  Form1().TextBox4.Text = "Sydney"
                                  Form1().ComboBox1.Text = "GMT +10"
-                                 Module1.Save_New_Location()
+                                 Pocket_Salah_Root.Module1.Save_New_Location()
                                  Form1().ComboBox3.Text = "Sydney"
                                  Form1().TextBox1.Text = ""
                                  Form1().ComboBox1.Text = "GMT"
-                                 Module1.get_location_info_from_file()
+                                 Pocket_Salah_Root.Module1.get_location_info_from_file()
                                  Return {Form1().TextBox1.Text, Form1().TextBox2.Text, Form1().TextBox3.Text, Form1().ComboBox1.Text, Form1().Label27.Text, Form1().Label33.Text}
                              End Function)
         Assert.Equal({"-33.8678", "151.2073", "58", "GMT +10", "Latitude: 33.8678° S", "Longitude: 151.2073° E"}, place)
@@ -104,15 +99,15 @@ Public Class RulesTests
         Dim restored = App.Read(Function()
                                     Form1().RadioButton5.Checked = True
                                     Form1().DateTimePicker3.Value = New Date(2026, 10, 25)
-                                    Module1.Save_Properties()
+                                    Pocket_Salah_Root.Module1.Save_Properties()
                                     Form1().RadioButton6.Checked = True
                                     Form1().DateTimePicker3.Value = New Date(2026, 11, 1)
-                                    Module1.Load_Properties()
+                                    Pocket_Salah_Root.Module1.Load_Properties()
                                     Return Form1().RadioButton5.Checked AndAlso Form1().DateTimePicker3.Value = New Date(2026, 10, 25)
                                 End Function)
         Assert.True(restored)
         File.WriteAllLines(settings, {"V2.8", "Amman, Jordan"})
-        App.Run(Sub() Module1.Load_Properties())
+        App.Run(Sub() Pocket_Salah_Root.Module1.Load_Properties())
         Assert.False(File.Exists(settings))
         Assert.Equal("Champaign, IL, USA", App.Read(Function() Form1().Button8.Text))
     End Sub
