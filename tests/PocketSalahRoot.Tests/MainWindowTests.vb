@@ -14,6 +14,8 @@ Public Class MainWindowTests
         Threading.Thread.Sleep(1500)
         Assert.Matches("^(\d\d:\d\d [AP]M ){5}\d\d:\d\d [AP]M$", App.Times())
         Assert.Equal(268, App.Read(Function() Form1().Size.Height))
+        ' The pages scroll to their last control only when the tab control lies inside the window.
+        Assert.True(App.Read(Function() Form1().ClientRectangle.Contains(Form1().TabControl1.Bounds)))
         Assert.Equal("Champaign, IL, USA", App.Read(Function() Form1().Label1.Text))
         Assert.Equal("Champaign, IL, USA", App.Read(Function() Form1().Button8.Text))
         Assert.Equal("The Qiblah is 48.39° E from true N", App.Read(Function() Form1().Label24.Text))
@@ -83,6 +85,48 @@ Public Class MainWindowTests
         Assert.Equal("km/h", App.Read(Function() Program.Forms.Form3.Button3.Text))
         App.Run(Sub() Program.Forms.Form3.MenuItem1.PerformClick())
         Assert.True(App.Read(Function() Form1().Visible AndAlso Not Program.Forms.Form3.Visible))
+    End Sub
+
+    ''' <summary>Does the receiver's part: DoUpdate leaves the chunk read from the port in TextBox1 and
+    ''' the last fix's latitude, speed and fix quality in Label7, Label3 and Label13. Then Fix Location.</summary>
+    Private Shared Sub Receive_And_Fix(ByVal gga As String, ByVal utc As Date)
+        Dim sentence = Function(body As String) "$" & body & "*" & body.Aggregate(0, Function(x, c) x Xor AscW(c)).ToString("X2") & vbCrLf
+        App.Run(Sub()
+                    Program.Forms.Form3.TextBox1.Text = sentence("GPGGA," & utc.ToString("HHmmss") & "," & gga) &
+                        sentence("GPRMC," & utc.ToString("HHmmss") & ",A,4807.038,N,01131.000,E,022.4,084.4," & utc.ToString("ddMMyy") & ",003.1,W")
+                    Program.Forms.Form3.Label7.Text = "4807.038 N"
+                    Program.Forms.Form3.Label3.Text = "41.48"
+                    Program.Forms.Form3.Label13.Text = "GPS fix"
+                    Program.Forms.Form3.Button2.PerformClick()
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Fix_Location_takes_place_zone_times_and_qibla_from_the_receiver_and_refuses_a_fix_without_position()
+        App.Champaign_On(New Date(2026, 6, 21))
+        App.Run(Sub()
+                    Form1().RadioButton4.Checked = True
+                    Form1().ComboBox3.SelectedIndex = 1
+                End Sub)
+        Dim place = Function() App.Read(Function() {Form1().TextBox1.Text, Form1().TextBox2.Text, Form1().TextBox3.Text, Form1().ComboBox1.Text})
+        App.Expect("OK")
+        Receive_And_Fix(",,,,,0,00,,,M,,M,,", Now.ToUniversalTime())
+        Assert.Equal({"No GPS fix!"}, App.Shown)
+        Assert.Equal({"0.00", "0.00", "0.00", "GMT"}, place())
+        Assert.True(App.Read(Function() Program.Forms.Form3.Visible))
+        ' The zone is the receiver's UTC against the clock in whole minutes, here one hour behind it:
+        ' the minute must not turn over before the click.
+        While Now.Second > 50
+            Threading.Thread.Sleep(200)
+        End While
+        App.Expect("No")
+        Receive_And_Fix("4807.038,N,01131.000,E,1,08,0.9,545.4,M,46.9,M,,", Now.AddHours(-1))
+        Assert.Equal({"Do you want to save this location?", "Done"}, App.Shown)
+        Assert.Equal({"48.1173", "11.5167", "545.4", "GMT +1"}, place())
+        Assert.Equal("GPS", App.Read(Function() Form1().Button8.Text))
+        Assert.True(App.Read(Function() Form1().Visible AndAlso Not Program.Forms.Form3.Visible))
+        Assert.Equal("01:55 AM 04:07 AM 12:15 PM 04:31 PM 08:24 PM 10:36 PM", App.Times())
+        Assert.Equal("The Qiblah is 129.7° E from true N", App.Read(Function() Form1().Label24.Text))
     End Sub
 
     ''' <summary>Fills the new-location fields as a user does after PictureBox15, then saves with PictureBox22.</summary>
