@@ -1671,7 +1671,9 @@ namespace Dbasic {
 					}
 				}catch(Exception __ex){
 					// Any failure ends the run here, including a malformed field inside a
-					// 76-character row. The calendar keeps whatever was already removed or added.
+					// 76-character row. The calendar keeps whatever was already removed or added,
+					// and the file is closed so that the next Add to Calendar can open it again.
+					if (htStreams.Contains("_main_c1")) { ((IStream)htStreams["_main_c1"]).Close(); htStreams.Remove("_main_c1"); System.GC.Collect(); }
 					ShowError(__ex,"__main_menu19_click");
 					return "";
 				}

@@ -140,10 +140,10 @@ Partial Public Class Form1
             Cursor.Current = Cursors.WaitCursor
             'Showing a bussy cursor 
             If RadioButton3.Checked Then
-                'Use calculated locations, not the GPS indicated one
+                'Remember the daylight saving choice, the export changes it day by day
                 Location_Flag = "Yes"
             Else
-                Location_Flag = "Yes"
+                Location_Flag = "No"
             End If
             ' The radio buttons are set again after the export. If a value changes, its
             ' CheckedChanged handler runs Prayer_Time_Calculation again.
@@ -160,6 +160,8 @@ Partial Public Class Form1
             ' This confirmation appears only if nothing above threw.
             MessageBox.Show("Pocket_Salah_Annual.txt file has been created", "Note", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         Catch ex As Exception
+            Cursor.Current = Cursors.Default
+            MessageBox.Show(ex.Message.ToString, "Error")
         End Try
 
     End Sub
@@ -188,6 +190,7 @@ Partial Public Class Form1
             ' "Saved" appears only when Save_Properties returned without an exception.
             MessageBox.Show("Saved", "Note", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error")
         End Try
     End Sub
 #End Region
@@ -456,11 +459,11 @@ Partial Public Class Form1
             End If
         Catch ex As Exception
             ' Any exception above lands here, including one from Save_New_Location or the
-            ' calculations. The settings file Pocket_Salah.brth next to the executable is then
-            ' deleted.
+            ' calculations. The saved locations in Pocket_Salah.brth are kept, and only the
+            ' temp file bkb1.bslh of an unfinished save is deleted.
             MessageBox.Show("Please make sure that you have entered all needed information correctly, latitude, longitude, altitude, location name, and GMT time difference.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
-            File.Delete(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) & "\Pocket_Salah.brth")
+            File.Delete(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) & "\bkb1.bslh")
 
         End Try
     End Sub
@@ -480,10 +483,9 @@ Partial Public Class Form1
             Dim Ray As String
 
             Angle = Val(Label50.Text)
-            ' 22/7 stands in for pi here, so the factor is about 0.017460 rather than 0.017453. At
-            ' 90 degrees this gives about 1.5714 radians, X1 about 35 and Y1 about -0.01, so the
-            ' needle ends near (75, 40) and points right.
-            AngleInRadians = Angle * (22 / (7 * 180))
+            ' At 90 degrees this gives pi/2 radians, X1 35 and Y1 0, so the needle ends at (75, 40)
+            ' and points right.
+            AngleInRadians = Angle * (PI / 180)
             Ray = 35
 
             ' Sine drives x and cosine drives y, and Y1 is subtracted because screen y grows
@@ -508,6 +510,7 @@ Partial Public Class Form1
                 canvas.DrawLine(p, 80, 80, CInt(X2 * 2), CInt(Y2 * 2))
 
             End If
+            p.Dispose()
 
         Catch ex As Exception
         End Try

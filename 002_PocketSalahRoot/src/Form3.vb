@@ -481,20 +481,20 @@ Public Class Form3
             End If
             Dim new_arrow_angle As String = 0
             ' The heading is snapped to a multiple of 45. Negative bearings map to 315, 270 and
-            ' 225.
-            If brng >= 0 And brng <= 22 Then
+            ' 225. Each bin runs up to the next one's start, so a bearing such as 67.6 finds one.
+            If brng >= 0 And brng < 23 Then
                 new_arrow_angle = 0
             End If
-            If brng <= -1 And brng >= -22 Then
+            If brng < 0 And brng > -23 Then
                 new_arrow_angle = 0
             End If
-            If brng >= 23 And brng <= 67 Then
+            If brng >= 23 And brng < 68 Then
                 new_arrow_angle = 45
             End If
-            If brng >= 68 And brng <= 112 Then
+            If brng >= 68 And brng < 113 Then
                 new_arrow_angle = 90
             End If
-            If brng >= 113 And brng <= 157 Then
+            If brng >= 113 And brng < 158 Then
                 new_arrow_angle = 135
             End If
             If brng >= 158 And brng <= 180 Then
@@ -503,13 +503,13 @@ Public Class Form3
             If brng <= -158 And brng >= -180 Then
                 new_arrow_angle = 180
             End If
-            If brng <= -23 And brng >= -67 Then
+            If brng <= -23 And brng > -68 Then
                 new_arrow_angle = 315
             End If
-            If brng <= -68 And brng >= -112 Then
+            If brng <= -68 And brng > -113 Then
                 new_arrow_angle = 270
             End If
-            If brng <= -113 And brng >= -157 Then
+            If brng <= -113 And brng > -158 Then
                 new_arrow_angle = 225
             End If
             ' The stored fix is replaced only after both old and new values have been parsed

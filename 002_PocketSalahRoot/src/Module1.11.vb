@@ -529,8 +529,8 @@ Partial Module Module1
         End Try
     End Sub
     ''' <summary>
-    ''' Returns at once when KeepAlive.exe is not found in the application's directory. Errors are
-    ''' swallowed.
+    ''' Returns at once when KeepAlive.exe is not found in the application's directory; otherwise
+    ''' ends the running KeepAlive processes. Errors are swallowed.
     ''' </summary>
     Public Sub keep_alive_ends()
 
@@ -548,8 +548,9 @@ Partial Module Module1
             If System.IO.File.Exists(_FileName) = False Then
                 Exit Sub
             Else
-                Dim LogProcs As New Process()
-                LogProcs.Kill()
+                For Each LogProcs As Process In Process.GetProcessesByName("KeepAlive")
+                    LogProcs.Kill()
+                Next
             End If
         Catch ex As Exception
         End Try

@@ -231,7 +231,8 @@ Partial Module Module1
             'update the location combobox.
             Add_Saved_Locations()
         Catch ex As Exception
-
+            ' PictureBox22 tells the user that nothing was saved.
+            Throw
         End Try
     End Sub
 

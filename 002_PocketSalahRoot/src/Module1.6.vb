@@ -289,6 +289,8 @@ Partial Module Module1
             Form1.DateTimePicker1.Value = Date.Today
 
         Catch ex As Exception
+            ' Button5 reports the failure instead of the confirmation.
+            Throw
         End Try
     End Sub
 
@@ -402,6 +404,8 @@ Partial Module Module1
             objStreamWriter.Close()
 
         Catch ex As Exception
+            ' Button6 reports the failure instead of "Saved".
+            Throw
         End Try
 
 

@@ -4,7 +4,7 @@ Partial Module Module1
     ''' <summary>
     ''' Reads the GPS text in Form3.TextBox1, fills latitude, longitude, altitude and the time-zone
     ''' entry on Form1, then computes prayer times and Qibla. Any exception, such as a sentence cut
-    ''' short or a missing comma, ends the routine silently because the Catch is empty.
+    ''' short or a missing comma, ends the routine with its message shown.
     ''' </summary>
     Public Sub Get_GPS_DADA()
         Try
@@ -272,6 +272,7 @@ Partial Module Module1
                 Form3.Hide()
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error")
         End Try
     End Sub
 #End Region

@@ -269,10 +269,12 @@ Partial Module Module1
 
                 ' The new settings are written to the temporary file first and only then moved
                 ' over the original, so the original is never opened for reading and writing at
-                ' once.
-                System.IO.File.Delete(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\Pocket_Salah_Prop.brth")
+                ' once. A file of another version gets nothing in the temp file and is kept.
+                If VALUE_1 = "V2.9" Then
+                    System.IO.File.Delete(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\Pocket_Salah_Prop.brth")
 
-                System.IO.File.Copy(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\bkb2.bslh", System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\Pocket_Salah_Prop.brth")
+                    System.IO.File.Copy(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\bkb2.bslh", System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\Pocket_Salah_Prop.brth")
+                End If
 
                 System.IO.File.Delete(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\bkb2.bslh")
 
@@ -284,7 +286,7 @@ Partial Module Module1
 
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message.ToString, "Error")
         End Try
 
     End Sub

@@ -18,7 +18,7 @@ Partial Module Module1
             'Get the Elevation from the User Input
             ' Elevation is used for the horizon dip correction at sunrise and sunset
             '------------------------------------------------------------
-            Dim Elevation As String = Form1.TextBox3.Text
+            Dim Elevation As String = Val(Form1.TextBox3.Text)
 
             '------------------------------------------------------------
             'Get Today.s Date and first day of year
@@ -114,10 +114,11 @@ Partial Module Module1
 
             'Converting from NORTH DECLINATION to SOUTHERN DECLINATION
 
-            If Val(Latitude) < 0 AndAlso Val(Declination) >= 0 Then
-                ' Only a non-negative declination is negated for southern latitudes. A value that
-                ' is already negative is left unchanged.
+            If Val(Latitude) < 0 Then
+                ' A southern place is mirrored to the north: latitude and declination both change
+                ' sign, which gives the same hour angles and shadow as the place itself.
                 Declination = -1 * Val(Declination)
+                Latitude = -1 * Val(Latitude)
             End If
 
             '------------------------------------------------------------
@@ -188,8 +189,7 @@ Partial Module Module1
             Dim Horizon_Angle As String
 
             ' The target altitude is -0.8333 - 0.0347 * sqrt(Elevation) degrees, e.g. Elevation
-            ' 100 gives -1.1803. Empty elevation text cannot convert to a number and raises an
-            ' exception, which the Catch below swallows.
+            ' 100 gives -1.1803. Empty elevation text counts as 0, as Val reads it.
             Horizon_Angle = System.Math.Acos((Math.Sin((-0.8333 - 0.0347 * Elevation ^ 0.5) * (3.142857142857143 / 180)) - Math.Sin(Declination) * Math.Sin(Latitude)) / (Math.Cos(Declination) * Math.Cos(Latitude))) * 57.27272727272727 / 15
 
             'Daylight saving : add one hour when the Selected Date is between
@@ -217,10 +217,10 @@ Partial Module Module1
             'Calculate the Asr shadow angle
 
             If Form1.RadioButton1.Checked = True Then
-                ' Shadow factor 1 plus tan(phi - d). The other button uses factor 2.
-                ASR_shadow = 1 + Math.Tan(Latitude - Declination)
+                ' Shadow factor 1 plus tan|phi - d|, the noon shadow. The other button uses factor 2.
+                ASR_shadow = 1 + Math.Tan(Math.Abs(Latitude - Declination))
             Else
-                ASR_shadow = 2 + Math.Tan(Latitude - Declination)
+                ASR_shadow = 2 + Math.Tan(Math.Abs(Latitude - Declination))
             End If
             Dim Maghreb_shadow As String
             Dim Maghreb As String
@@ -244,7 +244,7 @@ Partial Module Module1
             'If the character "." not found in the string 'Zuhr' 
             'then Hour = Zuhr (and the Minutes = 0). Then display ':00' After Hour
 
-            If IndexDecimalPoint = 0 Then
+            If IndexDecimalPoint = -1 Then
                 Zuhr_Hour = Zuhr
                 Form1.Label10.Text = Zuhr_Hour + ":00"
             Else
@@ -278,15 +278,16 @@ Partial Module Module1
             Dim IndexDecimalPointFajr As String
             Dim Fajr_Hour As String
 
-            ' Fajr is noon minus the hour angle for the Maghreb_alt depression.
-            Fajr = Val(Zuhr) - Val(ASR_Shafii)
+            ' Fajr is noon minus the hour angle for the Maghreb_alt depression. CDbl keeps a NaN
+            ' angle NaN, where Val would read it as 0 and give noon.
+            Fajr = Val(Zuhr) - CDbl(ASR_Shafii)
 
             IndexDecimalPointFajr = Fajr.IndexOf(".")
 
             'If the character "." not found in the string 'Fajr' 
             'then Hour = Fajr (and the Minutes = 0). Then display ':00' After Hour
 
-            If IndexDecimalPointFajr = 0 Then
+            If IndexDecimalPointFajr = -1 Then
                 Fajr_Hour = Fajr
                 Form1.Label8.Text = Fajr_Hour + ":00"
 
@@ -318,14 +319,14 @@ Partial Module Module1
             Dim Ishraq, IndexDecimalPointMaghreb, Ishraq_Hour As String
             ' Sunrise is noon minus the elevation-corrected horizon hour angle. The result goes to
             ' Label9.
-            Ishraq = Val(Zuhr) - Val(Horizon_Angle)
+            Ishraq = Val(Zuhr) - CDbl(Horizon_Angle)
 
             IndexDecimalPointMaghreb = Ishraq.IndexOf(".")
 
             'If the character "." not found in the string 'Ishraq' 
             'then Hour = Ishraq (and the Minutes = 0). Then display ':00' After Hour
 
-            If IndexDecimalPointMaghreb = 0 Then
+            If IndexDecimalPointMaghreb = -1 Then
                 Ishraq_Hour = Ishraq
                 Form1.Label9.Text = Ishraq_Hour + ":00"
 
@@ -358,14 +359,14 @@ Partial Module Module1
 
             ' Isha here holds sunset, noon plus the same horizon hour angle. It is shown on
             ' Label12 and reused for the fixed-interval Isha below.
-            Isha = Val(Zuhr) + Val(Horizon_Angle)
+            Isha = Val(Zuhr) + CDbl(Horizon_Angle)
 
             IndexDecimalPointIsha = Isha.IndexOf(".")
 
             'If the character "." not found in the string 'Isha' 
             'then Hour = Isha (and the Minutes = 0). Then display ':00' After Hour
 
-            If IndexDecimalPointIsha = 0 Then
+            If IndexDecimalPointIsha = -1 Then
                 Isha_Hour = Isha
                 Form1.Label12.Text = Isha_Hour + ":00"
 
@@ -395,7 +396,7 @@ Partial Module Module1
             '---------------------------------------------------------------------------------
             Dim Subh As String
             ' Subh holds the Asr time, noon plus the shadow hour angle. It is shown on Label11.
-            Subh = Val(Zuhr) + Val(Maghreb)
+            Subh = Val(Zuhr) + CDbl(Maghreb)
             ' then Minutes = After the Character "." Convert Hour to Minutes Round the Result
             'Then display Hour and Minutes 
 
@@ -406,7 +407,7 @@ Partial Module Module1
             'If the character "." not found in the string 'Subh' 
             'then Hour = Subh (and the Minutes = 0). Then display ':00' After Hour
 
-            If IndexDecimalPointSubh = 0 Then
+            If IndexDecimalPointSubh = -1 Then
                 Subh_Hour = Subh
                 Form1.Label11.Text = Subh_Hour + ":00"
 
@@ -451,7 +452,7 @@ Partial Module Module1
 
 
             Else
-                Asr_Zuhuri = Val(Zuhr) + Val(ASR_Hanafi)
+                Asr_Zuhuri = Val(Zuhr) + CDbl(ASR_Hanafi)
 
 
             End If
@@ -464,7 +465,7 @@ Partial Module Module1
 
             IndexDecimalPointASRHanafi = Asr_Zuhuri.IndexOf(".")
 
-            If IndexDecimalPointASRHanafi = 0 Then
+            If IndexDecimalPointASRHanafi = -1 Then
                 ASR_Hanafi_Hour = Asr_Zuhuri
                 Form1.Label13.Text = ASR_Hanafi_Hour + ":00"
             Else
@@ -486,9 +487,11 @@ Partial Module Module1
 
             Form1.Label1.Text = Form1.TextBox4.Text
 
-            ' This runs only after all six time labels have been written. If any earlier step
-            ' throws, the Catch ends the method silently: labels set before the failure show new
-            ' values, later ones keep their previous text, and this call is skipped.
+            ' This runs only after all six time labels have been written. A time the Sun does not
+            ' reach on that date, as Fajr and Isha at high latitudes in summer, shows NaN:00. If
+            ' any earlier step throws, the Catch ends the method silently: labels set before the
+            ' failure show new values, later ones keep their previous text, and this call is
+            ' skipped.
             Call Time_Correction_AM_PM()
 
         Catch ex As Exception

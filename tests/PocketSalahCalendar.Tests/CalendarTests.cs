@@ -129,6 +129,22 @@ namespace PocketSalahCalendar.Tests
         }
 
         [Fact]
+        public void A_row_that_fails_to_parse_ends_the_run_with_the_error_and_the_next_Add_reads_the_file_again()
+        {
+            DateTime today = DateTime.Today;
+            string[] times = { "05:00 AM", "06:30 AM", "12:10 PM", "03:20 PM", "05:45 PM", "07:05 PM" };
+            Calendar.Write_Annual(new[] { "13/45/2026" + Calendar.Row(today, times).Substring(10) });
+            Calendar.Run(w => Calendar.Menu(w, "Menu", "Add to Calendar").PerformClick(),
+                         w => Calendar.Write_Annual(new[] { Calendar.Row(today, times) }),
+                         w => Calendar.Menu(w, "Menu", "Add to Calendar").PerformClick());
+            Assert.Equal(4, Calendar.Shown.Count);
+            Assert.StartsWith("An error occurred on sub __main_menu19_click", Calendar.Shown[1]);
+            Assert.StartsWith("Please note", Calendar.Shown[2]);
+            Assert.Equal("All the data have been added to the calendar", Calendar.Shown[3]);
+            Assert.Equal(6, Calendar.Appointments().Length);
+        }
+
+        [Fact]
         public void Remove_takes_out_the_reminders_and_keeps_other_items()
         {
             File.WriteAllLines(Calendar.File("Appointments.txt"), new[] {

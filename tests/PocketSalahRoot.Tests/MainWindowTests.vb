@@ -63,7 +63,8 @@ Public Class MainWindowTests
         Assert.Equal("Latitude: 21.422368° N", App.Read(Function() Form1().Label27.Text))
         Assert.Equal("Mecca, Saudi Arabia", App.Read(Function() Form1().Button8.Text))
         Assert.NotEqual(marker, App.Read(Function() Form1().Label34.Location))
-        Assert.Equal("05:29 AM 06:36 AM 01:22 PM 04:33 PM 08:09 PM 09:15 PM", App.Times())
+        ' Mecca's latitude is below the June declination: Asr takes the noon shadow tan|phi - d|.
+        Assert.Equal("05:29 AM 06:36 AM 01:22 PM 04:42 PM 08:09 PM 09:15 PM", App.Times())
         Assert.Equal("The Qiblah is 298.27° E from true N", App.Read(Function() Form1().Label24.Text))
     End Sub
 
@@ -85,6 +86,23 @@ Public Class MainWindowTests
         Assert.Equal("km/h", App.Read(Function() Program.Forms.Form3.Button3.Text))
         App.Run(Sub() Program.Forms.Form3.MenuItem1.PerformClick())
         Assert.True(App.Read(Function() Form1().Visible AndAlso Not Program.Forms.Form3.Visible))
+    End Sub
+
+    <Fact>
+    Public Sub A_moving_receiver_turns_the_compass_to_the_nearest_45_degrees()
+        App.Start()
+        Dim heading = App.Read(Function()
+                                   ' From 10° N 10° E to a fix 67.7° from north, at 41 km/h.
+                                   Program.Forms.Form3.Label2.Text = "1000.0000 N"
+                                   Program.Forms.Form3.Label1.Text = "01000.0000 E"
+                                   Program.Forms.Form3.Label7.Text = "1000.2277 N"
+                                   Program.Forms.Form3.Label8.Text = "01000.5636 E"
+                                   Program.Forms.Form3.Label3.Text = "41.48"
+                                   Program.Forms.Form3.Button3.Text = "km/h"
+                                   App.Tick(Program.Forms.Form3.Timer1)
+                                   Return Program.Forms.Form3.Label4.Text
+                               End Function)
+        Assert.Equal("45", heading)
     End Sub
 
     ''' <summary>Does the receiver's part: DoUpdate leaves the chunk read from the port in TextBox1 and
@@ -114,6 +132,14 @@ Public Class MainWindowTests
         Assert.Equal({"No GPS fix!"}, App.Shown)
         Assert.Equal({"0.00", "0.00", "0.00", "GMT"}, place())
         Assert.True(App.Read(Function() Program.Forms.Form3.Visible))
+        ' A fix whose $GPRMC sentence has not arrived ends with the error, not in silence.
+        App.Expect("OK")
+        App.Run(Sub()
+                    Program.Forms.Form3.TextBox1.Text = "$GPGGA,120000,4807.038,N,01131.000,E,1,08,0.9,545.4,M,46.9,M,,*49" & vbCrLf
+                    Program.Forms.Form3.Button2.PerformClick()
+                End Sub)
+        Assert.Single(App.Shown)
+        Assert.Equal({"0.00", "0.00", "0.00", "GMT"}, place())
         ' The zone is the receiver's UTC against the clock in whole minutes, here one hour behind it:
         ' the minute must not turn over before the click.
         While Now.Second > 50
@@ -127,6 +153,47 @@ Public Class MainWindowTests
         Assert.True(App.Read(Function() Form1().Visible AndAlso Not Program.Forms.Form3.Visible))
         Assert.Equal("01:55 AM 04:07 AM 12:15 PM 04:31 PM 08:24 PM 10:36 PM", App.Times())
         Assert.Equal("The Qiblah is 129.7° E from true N", App.Read(Function() Form1().Label24.Text))
+    End Sub
+
+    <Fact>
+    Public Sub A_system_with_a_24_hour_clock_and_a_decimal_comma_gets_the_same_times_countdown_qibla_and_GPS_zone()
+        Dim system As Globalization.CultureInfo = Globalization.CultureInfo.DefaultThreadCurrentCulture
+        Globalization.CultureInfo.DefaultThreadCurrentCulture = Globalization.CultureInfo.GetCultureInfo("de-DE")
+        Try
+            App.Restart()
+            App.Champaign_On(New Date(2026, 6, 21))
+            Assert.Equal("03:46 AM 05:20 AM 12:55 PM 04:53 PM 08:29 PM 10:04 PM", App.Times())
+            Assert.Equal("The Qiblah is 48.39° E from true N", App.Read(Function() Form1().Label24.Text))
+            ' With every time 90 minutes ahead the countdown reads 1:30, or 1:29 if the minute turns.
+            Dim left = App.Read(Function()
+                                    Dim ahead As String = Now.AddMinutes(90).ToString("hh:mm tt", Globalization.CultureInfo.InvariantCulture)
+                                    For Each time As Label In {Form1().Label8, Form1().Label9, Form1().Label10, Form1().Label11, Form1().Label12, Form1().Label13}
+                                        time.Text = ahead
+                                    Next
+                                    Pocket_Salah_Root.Module1.Prayer_Time_Remains()
+                                    Return Form1().Label23.Text.Replace(" ", ":")
+                                End Function)
+            Assert.Contains(left, {"1:30", "1:29"})
+            ' The receiver's clock one hour behind gives GMT +1, on Fix Location and in the live update.
+            App.Run(Sub()
+                        Form1().RadioButton4.Checked = True
+                        Form1().ComboBox3.SelectedIndex = 1
+                        Program.Forms.Form3.Label8.Text = "01131.000 E"
+                    End Sub)
+            While Now.Second > 50
+                Threading.Thread.Sleep(200)
+            End While
+            App.Expect("No")
+            Receive_And_Fix("4807.038,N,01131.000,E,1,08,0.9,545.4,M,46.9,M,,", Now.AddHours(-1))
+            Assert.Equal("GMT +1", App.Read(Function() Form1().ComboBox1.Text))
+            App.Run(Sub()
+                        Form1().ComboBox1.Text = "GMT"
+                        App.Tick(Program.Forms.Form3.Timer2)
+                    End Sub)
+            Assert.Equal("GMT +1", App.Read(Function() Form1().ComboBox1.Text))
+        Finally
+            Globalization.CultureInfo.DefaultThreadCurrentCulture = system
+        End Try
     End Sub
 
     ''' <summary>Fills the new-location fields as a user does after PictureBox15, then saves with PictureBox22.</summary>
@@ -175,6 +242,11 @@ Public Class MainWindowTests
         Assert.Equal("Location: North is already exist, please chose different name", App.Shown(1))
         Assert.Equal(6, File.ReadAllLines(Path.Combine(App.Folder, "Pocket_Salah.brth")).Length)
         Assert.Equal("Latitude", App.Read(Function() Form1().Label14.Text))
+        ' A latitude that cannot be stored is refused, and the places saved before are kept.
+        App.Expect("OK")
+        Add_Location("Far", "1e30")
+        Assert.StartsWith("Please make sure that you have entered all needed information", App.Shown.Last())
+        Assert.Equal("North", File.ReadAllLines(Path.Combine(App.Folder, "Pocket_Salah.brth"))(3))
     End Sub
 
     <Fact>
@@ -215,8 +287,13 @@ Public Class MainWindowTests
     Public Sub Annual_file_holds_12_header_lines_then_a_76_character_row_per_day()
         App.Champaign_On(Date.Today)
         App.Expect("OK")
-        App.Run(Sub() App.Click(Form1().Button5))
+        App.Run(Sub()
+                    Form1().RadioButton4.Checked = True
+                    App.Click(Form1().Button5)
+                End Sub)
         Assert.Equal("Pocket_Salah_Annual.txt file has been created", App.Shown.Last())
+        ' The export sets daylight saving day by day, then gives back the user's choice.
+        Assert.True(App.Read(Function() Form1().RadioButton4.Checked))
         Dim lines = File.ReadAllLines(Path.Combine(App.Folder, "Pocket_Salah_Annual.txt"))
         Assert.EndsWith("annual prayer time for Champaign, IL, USA", lines(5))
         Assert.StartsWith("Date          Fajr", lines(10))
@@ -225,6 +302,17 @@ Public Class MainWindowTests
         Assert.All(rows, Sub(r) Assert.Equal(76, r.Length))
         Assert.StartsWith("01/01/" & Now.Year & "   ", rows(0))
         Assert.StartsWith("12/31/" & Now.Year & "   ", rows.Last())
+        ' A file that cannot be written gives the error instead of the confirmation.
+        File.Delete(Path.Combine(App.Folder, "Pocket_Salah_Annual.txt"))
+        Directory.CreateDirectory(Path.Combine(App.Folder, "Pocket_Salah_Annual.txt"))
+        Try
+            App.Expect("OK")
+            App.Run(Sub() App.Click(Form1().Button5))
+            Assert.Equal(2, App.Shown.Count)
+            Assert.DoesNotContain("Pocket_Salah_Annual.txt file has been created", App.Shown)
+        Finally
+            Directory.Delete(Path.Combine(App.Folder, "Pocket_Salah_Annual.txt"))
+        End Try
     End Sub
 
     <Fact>
@@ -266,6 +354,10 @@ Public Class MainWindowTests
         App.Run(Sub() App.Click(Form1().Button12))
         Assert.Equal("Default theme color will show after you restart Pocket Salah", App.Shown.Last())
         Assert.Equal("Yellow_Theme", File.ReadAllLines(Path.Combine(App.Folder, "Pocket_Salah_Prop.brth"))(12))
+        ' A settings file of another version is left as it is.
+        File.WriteAllLines(Path.Combine(App.Folder, "Pocket_Salah_Prop.brth"), {"V2.8", "Amman, Jordan"})
+        App.Run(Sub() App.Click(Form1().Button12))
+        Assert.Equal({"V2.8", "Amman, Jordan"}, File.ReadAllLines(Path.Combine(App.Folder, "Pocket_Salah_Prop.brth")))
     End Sub
 
     <Fact>

@@ -30,6 +30,28 @@ Public Class RulesTests
     End Sub
 
     <Fact>
+    Public Sub Times_follow_the_Sun_in_a_southern_winter_and_in_a_northern_summer_without_night()
+        App.Champaign_On(New Date(2026, 6, 21))
+        Dim times = App.Read(Function()
+                                 Form1().RadioButton4.Checked = True
+                                 Return {"-33.86785|151.20732|58|GMT +10", "60|10.5||GMT +1"}.Select(Function(place)
+                                                                                                        Dim fields = place.Split("|"c)
+                                                                                                        Form1().TextBox1.Text = fields(0)
+                                                                                                        Form1().TextBox2.Text = fields(1)
+                                                                                                        Form1().TextBox3.Text = fields(2)
+                                                                                                        Form1().ComboBox1.Text = fields(3)
+                                                                                                        Pocket_Salah_Root.Module1.Prayer_Time_Calculation()
+                                                                                                        Return App.Times()
+                                                                                                    End Function).ToArray()
+                             End Function)
+        ' Sydney in June: a short day, sunrise near 7:00 and sunset near 16:55.
+        Assert.Equal("05:46 AM 06:59 AM 11:57 AM 02:36 PM 04:55 PM 06:08 PM", times(0))
+        ' At 60° N the Sun never sinks 15° below the horizon: Fajr and Isha have no time, and the
+        ' others are still worked out, with an empty altitude taken as 0.
+        Assert.Equal("NaN:00 02:53 AM 12:20 PM 05:01 PM 09:46 PM NaN:00", times(1))
+    End Sub
+
+    <Fact>
     Public Sub AM_PM_correction_pads_hours_and_turns_24_hours_into_12()
         App.Start()
         Dim corrected = App.Read(Function()
