@@ -1,6 +1,5 @@
 using System;
 using System.Windows.Forms;
-// Original Desc: The form, menu and event binding of the program's runtime.
 namespace Dbasic.EnhancedControls
 {
 public class CEnhancedObject

@@ -1,5 +1,4 @@
 using System;
-// Original Desc: The program's own runtime helpers that b4p.cs calls.
 namespace Dbasic
 {
 public class Other

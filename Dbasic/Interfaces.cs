@@ -1,5 +1,4 @@
 using System;
-// Original Desc: Define interfaces.
 namespace Dbasic
 {
 public interface IEnabled
