@@ -129,51 +129,50 @@ Partial Module Module1
             '------------------------------------------------------------
             'Set the Angle below Horizon for Fajr and Isha
             '------------------------------------------------------------
-            Dim Maghreb_alt As String = 18
+            Dim Fajr_alt As String = 18
             Dim Isha_alt As String = 18
 
 
-            ' Any index not tested below, including -1, keeps the 18 and 18 defaults. Maghreb_alt
-            ' is the depression used for Fajr, and Isha_alt is the one used for Isha.
+            ' Any index not tested below, including -1, keeps the 18 and 18 defaults.
             If Form1.ComboBox2.SelectedIndex = 4 Then
-                Maghreb_alt = 18
+                Fajr_alt = 18
                 Isha_alt = 18
             End If
             If Form1.ComboBox2.SelectedIndex = 3 Then
-                Maghreb_alt = 15
+                Fajr_alt = 15
                 Isha_alt = 15
             End If
 
             If Form1.ComboBox2.SelectedIndex = 1 Then
-                Maghreb_alt = 18
+                Fajr_alt = 18
                 Isha_alt = 17
             End If
             If Form1.ComboBox2.SelectedIndex = 2 Then
-                Maghreb_alt = 19.5
+                Fajr_alt = 19.5
                 Isha_alt = 17.5
             End If
             If Form1.ComboBox2.SelectedIndex = 0 Then
-                Maghreb_alt = 19
+                Fajr_alt = 19
                 Isha_alt = 19
             End If
             'Note : The distance between the Sun Center and the horizon is the horizon dip + 0.8333 (Degree)
             'The diameter of the Sun 0f 32 minutes in arcs With regard To atmosphere.
 
-            Maghreb_alt = Maghreb_alt * 3.142857142857143 / 180
+            Fajr_alt = Fajr_alt * 3.142857142857143 / 180
             Isha_alt = Isha_alt * 3.142857142857143 / 180
             '-----------------------------------------------------------------------
             'Hour angles (in hours) of the Sun below the Horizon for Fajr and Isha
             '-----------------------------------------------------------------------
-            Dim ASR_Shafii, ASR_Hanafi As String
+            Dim Fajr_Angle, Isha_Angle As String
 
             ' Hour angle from cos H = (-sin a - sin d sin phi) / (cos d cos phi). Multiplying by
             ' 57.2727... (180 divided by 22/7) and dividing by 15 turns radians into hours. If the
             ' argument falls outside -1..1, Acos returns NaN, because the Sun never reaches that
             ' depression on that date.
-            ASR_Shafii = System.Math.Acos((-Math.Sin(Maghreb_alt) - Math.Sin(Declination) * Math.Sin(Latitude)) / (Math.Cos(Declination) * Math.Cos(Latitude))) * 57.27272727272727 / 15
+            Fajr_Angle = System.Math.Acos((-Math.Sin(Fajr_alt) - Math.Sin(Declination) * Math.Sin(Latitude)) / (Math.Cos(Declination) * Math.Cos(Latitude))) * 57.27272727272727 / 15
 
             ' Same formula with Isha_alt. The result is added to Zuhr further down.
-            ASR_Hanafi = System.Math.Acos((-Math.Sin(Isha_alt) - Math.Sin(Declination) * Math.Sin(Latitude)) / (Math.Cos(Declination) * Math.Cos(Latitude))) * 57.27272727272727 / 15
+            Isha_Angle = System.Math.Acos((-Math.Sin(Isha_alt) - Math.Sin(Declination) * Math.Sin(Latitude)) / (Math.Cos(Declination) * Math.Cos(Latitude))) * 57.27272727272727 / 15
 
             'Calculate for the Zuhr time : derived from the Transit Formula
 
@@ -222,16 +221,16 @@ Partial Module Module1
             Else
                 ASR_shadow = 2 + Math.Tan(Math.Abs(Latitude - Declination))
             End If
-            Dim Maghreb_shadow As String
-            Dim Maghreb As String
+            Dim Asr_alt As String
+            Dim Asr_Angle As String
 
             ' 2 * Atan(1) is pi/2 from the library, not 22/7. sin(Atan(s) + pi/2) equals 1 /
             ' sqrt(1 + s^2), which is the sine of the altitude whose cotangent is s. For s = 1
             ' that altitude is 45 degrees.
-            Maghreb_shadow = System.Math.Atan(ASR_shadow) + (2 * System.Math.Atan(1))
+            Asr_alt = System.Math.Atan(ASR_shadow) + (2 * System.Math.Atan(1))
             ' Unlike the twilight angles, this numerator adds the sine rather than subtracting it,
             ' because the Asr altitude is above the horizon.
-            Maghreb = System.Math.Acos((Math.Sin(Maghreb_shadow) - Math.Sin(Declination) * Math.Sin(Latitude)) / (Math.Cos(Declination) * Math.Cos(Latitude))) * 57.27272727272727 / 15
+            Asr_Angle = System.Math.Acos((Math.Sin(Asr_alt) - Math.Sin(Declination) * Math.Sin(Latitude)) / (Math.Cos(Declination) * Math.Cos(Latitude))) * 57.27272727272727 / 15
 
             'Translate ZUHUR from Hour System Into 24 Hour System
             'First determine the Index of the Decimal Point of the Zuhr time
@@ -278,9 +277,9 @@ Partial Module Module1
             Dim IndexDecimalPointFajr As String
             Dim Fajr_Hour As String
 
-            ' Fajr is noon minus the hour angle for the Maghreb_alt depression. CDbl keeps a NaN
+            ' Fajr is noon minus the hour angle for the Fajr_alt depression. CDbl keeps a NaN
             ' angle NaN, where Val would read it as 0 and give noon.
-            Fajr = Val(Zuhr) - CDbl(ASR_Shafii)
+            Fajr = Val(Zuhr) - CDbl(Fajr_Angle)
 
             IndexDecimalPointFajr = Fajr.IndexOf(".")
 
@@ -316,17 +315,17 @@ Partial Module Module1
             'First determine the Index of the Decimal Point of the Ishraq time
             'and display it on the Label9
 
-            Dim Ishraq, IndexDecimalPointMaghreb, Ishraq_Hour As String
+            Dim Ishraq, IndexDecimalPointIshraq, Ishraq_Hour As String
             ' Sunrise is noon minus the elevation-corrected horizon hour angle. The result goes to
             ' Label9.
             Ishraq = Val(Zuhr) - CDbl(Horizon_Angle)
 
-            IndexDecimalPointMaghreb = Ishraq.IndexOf(".")
+            IndexDecimalPointIshraq = Ishraq.IndexOf(".")
 
             'If the character "." not found in the string 'Ishraq' 
             'then Hour = Ishraq (and the Minutes = 0). Then display ':00' After Hour
 
-            If IndexDecimalPointMaghreb = -1 Then
+            If IndexDecimalPointIshraq = -1 Then
                 Ishraq_Hour = Ishraq
                 Form1.Label9.Text = Ishraq_Hour + ":00"
 
@@ -336,17 +335,17 @@ Partial Module Module1
                 ' then Minutes = After the Character "." Convert Hour to Minutes Round the Result
                 'Then display Hour and Minutes 
 
-                Ishraq_Hour = Ishraq.Substring(0, IndexDecimalPointMaghreb)
-                Dim Maghreb_Minutes As Double
-                Maghreb_Minutes = Ishraq.Substring(IndexDecimalPointMaghreb) * 60
-                Maghreb_Minutes = System.Math.Round(Maghreb_Minutes)
+                Ishraq_Hour = Ishraq.Substring(0, IndexDecimalPointIshraq)
+                Dim Ishraq_Minutes As Double
+                Ishraq_Minutes = Ishraq.Substring(IndexDecimalPointIshraq) * 60
+                Ishraq_Minutes = System.Math.Round(Ishraq_Minutes)
 
-                If Maghreb_Minutes < 10 Then
-                    Form1.Label9.Text = Ishraq_Hour + ":0" + CStr(Maghreb_Minutes)
-                ElseIf Maghreb_Minutes = 60 Then
+                If Ishraq_Minutes < 10 Then
+                    Form1.Label9.Text = Ishraq_Hour + ":0" + CStr(Ishraq_Minutes)
+                ElseIf Ishraq_Minutes = 60 Then
                     Form1.Label9.Text = Ishraq_Hour + 1 & ":00"
                 Else
-                    Form1.Label9.Text = Ishraq_Hour + ":" + CStr(Maghreb_Minutes)
+                    Form1.Label9.Text = Ishraq_Hour + ":" + CStr(Ishraq_Minutes)
                 End If
 
             End If
@@ -355,38 +354,38 @@ Partial Module Module1
             'Calculate the Sunset time (When the Sun reaches the Horizon after Zuhr)
             '---------------------------------------------------------------------------------
 
-            Dim Isha, IndexDecimalPointIsha, Isha_Hour As String
+            Dim Maghrib, IndexDecimalPointMaghrib, Maghrib_Hour As String
 
-            ' Isha here holds sunset, noon plus the same horizon hour angle. It is shown on
-            ' Label12 and reused for the fixed-interval Isha below.
-            Isha = Val(Zuhr) + CDbl(Horizon_Angle)
+            ' Maghrib is sunset, noon plus the same horizon hour angle. It is shown on Label12 and
+            ' reused for the fixed-interval Isha below.
+            Maghrib = Val(Zuhr) + CDbl(Horizon_Angle)
 
-            IndexDecimalPointIsha = Isha.IndexOf(".")
+            IndexDecimalPointMaghrib = Maghrib.IndexOf(".")
 
-            'If the character "." not found in the string 'Isha' 
-            'then Hour = Isha (and the Minutes = 0). Then display ':00' After Hour
+            'If the character "." not found in the string 'Maghrib' 
+            'then Hour = Maghrib (and the Minutes = 0). Then display ':00' After Hour
 
-            If IndexDecimalPointIsha = -1 Then
-                Isha_Hour = Isha
-                Form1.Label12.Text = Isha_Hour + ":00"
+            If IndexDecimalPointMaghrib = -1 Then
+                Maghrib_Hour = Maghrib
+                Form1.Label12.Text = Maghrib_Hour + ":00"
 
             Else
-                'If the "." Character is found in the string 'Isha' then separate Hours from Minutes
+                'If the "." Character is found in the string 'Maghrib' then separate Hours from Minutes
                 ' then Hour = Before character "." (Integer)
                 ' then Minutes = After the Character "." Convert Hour to Minutes Round the Result
                 'Then display Hour and Minutes 
 
-                Dim Isha_Minutes As Double
-                Isha_Hour = Isha.Substring(0, IndexDecimalPointIsha)
-                Isha_Minutes = Isha.Substring(IndexDecimalPointIsha) * 60
-                Isha_Minutes = System.Math.Round(Isha_Minutes)
+                Dim Maghrib_Minutes As Double
+                Maghrib_Hour = Maghrib.Substring(0, IndexDecimalPointMaghrib)
+                Maghrib_Minutes = Maghrib.Substring(IndexDecimalPointMaghrib) * 60
+                Maghrib_Minutes = System.Math.Round(Maghrib_Minutes)
 
-                If Isha_Minutes < 10 Then
-                    Form1.Label12.Text = Isha_Hour + ":0" + CStr(Isha_Minutes)
-                ElseIf Isha_Minutes = 60 Then
-                    Form1.Label12.Text = Isha_Hour + 1 & ":00"
+                If Maghrib_Minutes < 10 Then
+                    Form1.Label12.Text = Maghrib_Hour + ":0" + CStr(Maghrib_Minutes)
+                ElseIf Maghrib_Minutes = 60 Then
+                    Form1.Label12.Text = Maghrib_Hour + 1 & ":00"
                 Else
-                    Form1.Label12.Text = Isha_Hour + ":" + CStr(Isha_Minutes)
+                    Form1.Label12.Text = Maghrib_Hour + ":" + CStr(Maghrib_Minutes)
                 End If
 
             End If
@@ -394,40 +393,40 @@ Partial Module Module1
             '---------------------------------------------------------------------------------
             'Calculate the Asr time from the shadow angle
             '---------------------------------------------------------------------------------
-            Dim Subh As String
-            ' Subh holds the Asr time, noon plus the shadow hour angle. It is shown on Label11.
-            Subh = Val(Zuhr) + CDbl(Maghreb)
+            Dim Asr As String
+            ' Asr is noon plus the shadow hour angle. It is shown on Label11.
+            Asr = Val(Zuhr) + CDbl(Asr_Angle)
             ' then Minutes = After the Character "." Convert Hour to Minutes Round the Result
             'Then display Hour and Minutes 
 
-            Dim Subh_Hour, IndexDecimalPointSubh As String
+            Dim Asr_Hour, IndexDecimalPointAsr As String
 
-            IndexDecimalPointSubh = Subh.IndexOf(".")
+            IndexDecimalPointAsr = Asr.IndexOf(".")
 
-            'If the character "." not found in the string 'Subh' 
-            'then Hour = Subh (and the Minutes = 0). Then display ':00' After Hour
+            'If the character "." not found in the string 'Asr' 
+            'then Hour = Asr (and the Minutes = 0). Then display ':00' After Hour
 
-            If IndexDecimalPointSubh = -1 Then
-                Subh_Hour = Subh
-                Form1.Label11.Text = Subh_Hour + ":00"
+            If IndexDecimalPointAsr = -1 Then
+                Asr_Hour = Asr
+                Form1.Label11.Text = Asr_Hour + ":00"
 
             Else
-                'If the "." Character is found in the string 'Subh' then separate Hours from Minutes
+                'If the "." Character is found in the string 'Asr' then separate Hours from Minutes
                 ' then Hour = Before character "." (Integer)
                 ' then Minutes = After the Character "." Convert Hour to Minutes Round the Result
                 'Then display Hour and Minutes 
 
-                Dim Subh_Minutes As Double
-                Subh_Hour = Subh.Substring(0, IndexDecimalPointSubh)
-                Subh_Minutes = Subh.Substring(IndexDecimalPointSubh) * 60
-                Subh_Minutes = System.Math.Round(Subh_Minutes)
+                Dim Asr_Minutes As Double
+                Asr_Hour = Asr.Substring(0, IndexDecimalPointAsr)
+                Asr_Minutes = Asr.Substring(IndexDecimalPointAsr) * 60
+                Asr_Minutes = System.Math.Round(Asr_Minutes)
 
-                If Subh_Minutes < 10 Then
-                    Form1.Label11.Text = Subh_Hour + ":0" + CStr(Subh_Minutes)
-                ElseIf Subh_Minutes = 60 Then
-                    Form1.Label11.Text = Subh_Hour + 1 & ":00"
+                If Asr_Minutes < 10 Then
+                    Form1.Label11.Text = Asr_Hour + ":0" + CStr(Asr_Minutes)
+                ElseIf Asr_Minutes = 60 Then
+                    Form1.Label11.Text = Asr_Hour + 1 & ":00"
                 Else
-                    Form1.Label11.Text = Subh_Hour + ":" + CStr(Subh_Minutes)
+                    Form1.Label11.Text = Asr_Hour + ":" + CStr(Asr_Minutes)
                 End If
 
             End If
@@ -437,22 +436,22 @@ Partial Module Module1
             '   convention, otherwise from the Isha angle
             '---------------------------------------------------------------------------------
 
-            Dim Asr_Zuhuri As String
+            Dim Isha As String
 
             ' Only convention index 0 uses a fixed interval after sunset, 1.5 h when RadioButton6
-            ' is checked and 2 h otherwise. Every other index uses the Isha_alt hour angle.
+            ' is checked and 2 h otherwise. Every other index uses the Isha_Angle hour angle.
             If Form1.ComboBox2.SelectedIndex = 0 Then
                 If Form1.RadioButton6.Checked Then
-                    Asr_Zuhuri = Val(Isha) + 1.5
+                    Isha = Val(Maghrib) + 1.5
 
                 Else
-                    Asr_Zuhuri = Val(Isha) + 2
+                    Isha = Val(Maghrib) + 2
 
                 End If
 
 
             Else
-                Asr_Zuhuri = Val(Zuhr) + CDbl(ASR_Hanafi)
+                Isha = Val(Zuhr) + CDbl(Isha_Angle)
 
 
             End If
@@ -460,26 +459,26 @@ Partial Module Module1
             '---------------------------------------------------------------------------------
             'Displaying the Isha time
             '---------------------------------------------------------------------------------
-            Dim IndexDecimalPointASRHanafi As String
-            Dim ASR_Hanafi_Hour As String
+            Dim IndexDecimalPointIsha As String
+            Dim Isha_Hour As String
 
-            IndexDecimalPointASRHanafi = Asr_Zuhuri.IndexOf(".")
+            IndexDecimalPointIsha = Isha.IndexOf(".")
 
-            If IndexDecimalPointASRHanafi = -1 Then
-                ASR_Hanafi_Hour = Asr_Zuhuri
-                Form1.Label13.Text = ASR_Hanafi_Hour + ":00"
+            If IndexDecimalPointIsha = -1 Then
+                Isha_Hour = Isha
+                Form1.Label13.Text = Isha_Hour + ":00"
             Else
-                Dim ASR_Hanafi_Minutes As Double
+                Dim Isha_Minutes As Double
 
-                ASR_Hanafi_Hour = Asr_Zuhuri.Substring(0, IndexDecimalPointASRHanafi)
-                ASR_Hanafi_Minutes = Asr_Zuhuri.Substring(IndexDecimalPointASRHanafi) * 60
-                ASR_Hanafi_Minutes = System.Math.Round(ASR_Hanafi_Minutes)
-                If ASR_Hanafi_Minutes < 10 Then
-                    Form1.Label13.Text = ASR_Hanafi_Hour + ":0" + CStr(ASR_Hanafi_Minutes)
-                ElseIf ASR_Hanafi_Minutes = 60 Then
-                    Form1.Label13.Text = ASR_Hanafi_Hour + 1 & ":00"
+                Isha_Hour = Isha.Substring(0, IndexDecimalPointIsha)
+                Isha_Minutes = Isha.Substring(IndexDecimalPointIsha) * 60
+                Isha_Minutes = System.Math.Round(Isha_Minutes)
+                If Isha_Minutes < 10 Then
+                    Form1.Label13.Text = Isha_Hour + ":0" + CStr(Isha_Minutes)
+                ElseIf Isha_Minutes = 60 Then
+                    Form1.Label13.Text = Isha_Hour + 1 & ":00"
                 Else
-                    Form1.Label13.Text = ASR_Hanafi_Hour + ":" + CStr(ASR_Hanafi_Minutes)
+                    Form1.Label13.Text = Isha_Hour + ":" + CStr(Isha_Minutes)
                 End If
             End If
 
