@@ -584,26 +584,26 @@ Partial Module Module1
             If (S = "V2.9") Then
                 ' The lines before the city are read only to advance the reader, so their count
                 ' and order must match the file layout. The city is the fourteenth line.
-                Dim GPS_This_PC As String = SR.ReadLine()
-                Dim PC_Date_Time As String = SR.ReadLine()
-                Dim GPS_Date_Time As String = SR.ReadLine()
-                Dim Relation_GPS_PC As String = SR.ReadLine()
-                Dim Based_On_Tangible_Shadow As String = SR.ReadLine()
+                Dim Place As String = SR.ReadLine()
+                Dim Method As String = SR.ReadLine()
+                Dim Daylight_Saving As String = SR.ReadLine()
+                Dim Ramadhan As String = SR.ReadLine()
+                Dim Madhhab As String = SR.ReadLine()
 
                 ' These lines are converted to Integer. A non-numeric line throws, and the city is
                 ' not applied.
-                Dim hanafi_asar As Integer = SR.ReadLine()
-                Dim isha_waq_hanafi As Integer = SR.ReadLine()
-                Dim sunrise_shorok_iq As Integer = SR.ReadLine()
-                Dim Method As Integer = SR.ReadLine()
+                Dim Day1 As Integer = SR.ReadLine()
+                Dim Month1 As Integer = SR.ReadLine()
+                Dim Year1 As Integer = SR.ReadLine()
+                Dim Day2 As Integer = SR.ReadLine()
 
-                Dim Add_To_Times As Integer = SR.ReadLine()
-                Dim Add_To_Dhuhr As Integer = SR.ReadLine()
+                Dim Month2 As Integer = SR.ReadLine()
+                Dim Year2 As Integer = SR.ReadLine()
 
-                Dim Server_Preparing As String = SR.ReadLine()
+                Dim Theme As String = SR.ReadLine()
 
-                Dim City_Town As String = SR.ReadLine()
-                Form3.ComboBox6.Text = City_Town
+                Dim Com_Port As String = SR.ReadLine()
+                Form3.ComboBox6.Text = Com_Port
 
 
                 SR.Close()

@@ -297,9 +297,9 @@ Partial Module Module1
     '================================================================
     Public Sub Save_Properties()
 
-        Dim Temp As String
-        Dim City As String
+        Dim Place As String
         Dim Method As String
+        Dim Daylight_Saving As String
         Dim Ramadhan As String
         Dim Madhhab As String
         Dim Day1 As String
@@ -309,20 +309,19 @@ Partial Module Module1
         Dim Month2 As String
         Dim Year2 As String
         Dim Theme As String
-        Dim Language As String
+        Dim Com_Port As String
 
         Try
 
-            Temp = Form1.Label1.Text
-            City = Form1.ComboBox2.Text
-            Language = Form3.ComboBox6.Text
+            Place = Form1.Label1.Text
+            Method = Form1.ComboBox2.Text
+            Com_Port = Form3.ComboBox6.Text
 
-            ' Method records only whether RadioButton3 is checked, so it stores the
-            ' daylight-saving state shown at the moment of saving.
+            ' This is the daylight-saving state shown at the moment of saving.
             If Form1.RadioButton3.Checked = True Then
-                Method = "Yes"
+                Daylight_Saving = "Yes"
             Else
-                Method = "No"
+                Daylight_Saving = "No"
             End If
 
             If Form1.RadioButton5.Checked = True Then
@@ -387,9 +386,9 @@ Partial Module Module1
 
             'Write properties values
             objStreamWriter.WriteLine("V2.9")
-            objStreamWriter.WriteLine(Temp)
-            objStreamWriter.WriteLine(City)
+            objStreamWriter.WriteLine(Place)
             objStreamWriter.WriteLine(Method)
+            objStreamWriter.WriteLine(Daylight_Saving)
             objStreamWriter.WriteLine(Ramadhan)
             objStreamWriter.WriteLine(Madhhab)
             objStreamWriter.WriteLine(Day1)
@@ -399,7 +398,7 @@ Partial Module Module1
             objStreamWriter.WriteLine(Month2)
             objStreamWriter.WriteLine(Year2)
             objStreamWriter.WriteLine(Theme)
-            objStreamWriter.WriteLine(Language)
+            objStreamWriter.WriteLine(Com_Port)
 
             objStreamWriter.Close()
 
@@ -414,11 +413,11 @@ Partial Module Module1
     '================================================================
     Public Sub Load_Properties()
 
-        Dim Temp As String
-        Dim City As String
+        Dim Place As String
         Dim Method As String
+        Dim Daylight_Saving As String
         Dim Ramadhan As String
-        Dim Language As String
+        Dim Com_Port As String
         Dim Madhhab As String
         Dim Day1 As Integer
         Dim Month1 As Integer
@@ -452,9 +451,9 @@ Partial Module Module1
             ' A file whose first line differs from the expected marker is not read. It is deleted,
             ' so the next save writes a fresh one.
             If Version = "V2.9" Then
-                Temp = objStreamReader.ReadLine()
-                City = objStreamReader.ReadLine()
+                Place = objStreamReader.ReadLine()
                 Method = objStreamReader.ReadLine()
+                Daylight_Saving = objStreamReader.ReadLine()
                 Ramadhan = objStreamReader.ReadLine()
                 Madhhab = objStreamReader.ReadLine()
                 ' These lines are converted to Integer. A missing or non-numeric line throws, and
@@ -466,7 +465,7 @@ Partial Module Module1
                 Month2 = objStreamReader.ReadLine()
                 Year2 = objStreamReader.ReadLine()
                 Theme = objStreamReader.ReadLine()
-                Language = objStreamReader.ReadLine()
+                Com_Port = objStreamReader.ReadLine()
 
                 ' Yellow_Theme matches none of these checks, so no theme routine is called for it.
                 If Theme = "Gray_Theme" Then
@@ -488,10 +487,10 @@ Partial Module Module1
 
                 ' The value saved first after the marker goes to both ComboBox3 and the caption of
                 ' Button8.
-                Form1.ComboBox3.Text = Temp
-                Form1.Button8.Text = Temp
+                Form1.ComboBox3.Text = Place
+                Form1.Button8.Text = Place
 
-                Form1.ComboBox2.Text = City
+                Form1.ComboBox2.Text = Method
 
                 ' New Date throws for an impossible day, month or year. The theme and the two
                 ' combo boxes are already set by then, but the radio buttons are not.
@@ -500,7 +499,7 @@ Partial Module Module1
 
                 ' Both buttons of each pair are set explicitly, so the result does not depend on
                 ' their earlier state.
-                If Method = "Yes" Then
+                If Daylight_Saving = "Yes" Then
                     Form1.RadioButton3.Checked = True
                     Form1.RadioButton4.Checked = False
                 Else
