@@ -293,46 +293,46 @@ Partial Module Module1
 
         Try
 
-            M_Lattitude = CStr(21.422501) ' Makkah Latitude 
-            M_Longitude = CStr(-39.82619) ' Makkah Longitude
+            M_Lattitude = 21.422501 ' Makkah Latitude 
+            M_Longitude = -39.82619 ' Makkah Longitude
 
 
-            ' Unlike TextBox2, this is read without Val, so non-numeric text makes CDbl throw, and
-            ' the Catch then leaves the label and pointer unchanged.
+            ' Unlike TextBox2, this is read without Val, so non-numeric text throws where it is
+            ' used as a number, and the Catch then leaves the label and pointer unchanged.
             D_Lattitude = Form1.TextBox1.Text
 
             ' The entered longitude is negated to match the negative sign kept on Makkah's
             ' longitude at 291, so both use the same sign convention in the formula.
-            D_Longitude = CStr(Val(Form1.TextBox2.Text) * -1)
+            D_Longitude = Val(Form1.TextBox2.Text) * -1
 
             ' This factor turns degrees into radians; 57.2727... at 311 is its reciprocal, so the
             ' two must be changed together.
-            M_Lattitude = CStr(CDbl(M_Lattitude) * 0.01746031746031746)
+            M_Lattitude = M_Lattitude * 0.01746031746031746
 
-            D_Lattitude = CStr(CDbl(D_Lattitude) * 0.01746031746031746)
+            D_Lattitude = D_Lattitude * 0.01746031746031746
 
-            M_Longitude = CStr(CDbl(M_Longitude) * 0.01746031746031746)
+            M_Longitude = M_Longitude * 0.01746031746031746
 
-            D_Longitude = CStr(CDbl(D_Longitude) * 0.01746031746031746)
+            D_Longitude = D_Longitude * 0.01746031746031746
 
 
             ' Atan of this ratio only returns -90..90 degrees, so the quadrant is chosen
             ' afterwards from the longitude and latitude order.
-            N = CStr(Math.Sin(CDbl(D_Longitude) - CDbl(M_Longitude)) / (Math.Cos(CDbl(D_Lattitude)) * Math.Tan(CDbl(M_Lattitude)) - Math.Sin(CDbl(D_Lattitude)) * Math.Cos(CDbl(D_Longitude) - CDbl(M_Longitude))))
+            N = Math.Sin(D_Longitude - M_Longitude) / (Math.Cos(D_Lattitude) * Math.Tan(M_Lattitude) - Math.Sin(D_Lattitude) * Math.Cos(D_Longitude - M_Longitude))
 
-            N = CStr(Math.Atan(CDbl(N)))
+            N = Math.Atan(N)
 
-            N = CStr(CDbl(N) * 57.27272727272727)
+            N = N * 57.27272727272727
 
             ' Rounds to two decimals, e.g. 258.437 becomes 258.44.
-            N = CStr(Math.Round(CDbl(N) * 100) / 100)
+            N = Math.Round(N * 100) / 100
 
 
             If Val(D_Longitude) > Val(M_Longitude) Then
 
                 If Val(N) < 0 Then
 
-                    N = CStr(180 + CDbl(N))
+                    N = 180 + N
 
                 Else
 
@@ -345,11 +345,11 @@ Partial Module Module1
 
                 If D_Lattitude <= M_Lattitude Then
 
-                    N = CStr(360 + CDbl(N))
+                    N = 360 + N
 
                 Else
 
-                    N = CStr(180 + CDbl(N))
+                    N = 180 + N
 
                 End If
 
@@ -358,9 +358,9 @@ Partial Module Module1
 
 
             ' Keeps the bearing in the range 0 up to but not including 360.
-            If CDbl(N) = 360 Then
+            If N = 360 Then
 
-                N = CStr(0)
+                N = 0
 
 
             End If
@@ -372,27 +372,27 @@ Partial Module Module1
 
             ' Turns the compass bearing, clockwise from north, into the standard angle
             ' counterclockwise from east, e.g. 90 gives 0, a point to the right of the centre.
-            N_degree = CStr((90 - CDbl(N)) * 0.01746031746031746) ' STANDARD ANGLE 
+            N_degree = (90 - N) * 0.01746031746031746 ' STANDARD ANGLE 
 
-            X = CStr(100)
+            X = 100
 
-            Y = CStr(Math.Sin(CDbl(N_degree)) * CDbl(X))
-            Z = CStr(Math.Cos(CDbl(N_degree)) * CDbl(X))
+            Y = Math.Sin(N_degree) * X
+            Z = Math.Cos(N_degree) * X
 
-            x_axies = CStr(121 + CDbl(Z) - 18)
+            x_axies = 121 + Z - 18
 
             ' Y is subtracted because screen coordinates grow downwards.
-            y_axis = CStr(110 - CDbl(Y) - 20)
+            y_axis = 110 - Y - 20
 
             ' Only these two form heights use the base coordinates; any other height doubles them.
             If Form1.Size.Height = 348 Or Form1.Size.Height = 268 Then
 
-                Form1.PictureBox8.Location = New Point(CInt(x_axies), CInt(y_axis))
+                Form1.PictureBox8.Location = New Point(x_axies, y_axis)
 
             Else
 
 
-                Form1.PictureBox8.Location = New Point(CInt(CDbl(x_axies) * 2), CInt(CDbl(y_axis) * 2))
+                Form1.PictureBox8.Location = New Point(x_axies * 2, y_axis * 2)
 
             End If
 
@@ -412,48 +412,48 @@ Partial Module Module1
 
             ' Val gives 0 for empty or non-numeric text, so the marker falls at latitude 0,
             ' longitude 0 instead of failing.
-            D_Lattitude = CStr(Val(Form1.TextBox1.Text))
+            D_Lattitude = Val(Form1.TextBox1.Text)
 
-            D_Longitude = CStr(Val(Form1.TextBox2.Text))
+            D_Longitude = Val(Form1.TextBox2.Text)
 
             If D_Lattitude > 0 Then
 
                 ' Latitude becomes degrees down from the north pole, 0 to 180, and longitude at
                 ' 409 becomes 0 to 360 from the west edge.
-                D_Lattitude = CStr(90 - CDbl(D_Lattitude))
+                D_Lattitude = 90 - D_Lattitude
 
             Else
 
-                D_Lattitude = CStr(90 - CDbl(D_Lattitude))
+                D_Lattitude = 90 - D_Lattitude
 
             End If
 
             If D_Longitude > 0 Then
 
-                D_Longitude = CStr(180 + CDbl(D_Longitude))
+                D_Longitude = 180 + D_Longitude
 
             Else
 
-                D_Longitude = CStr(180 + CDbl(D_Longitude))
+                D_Longitude = 180 + D_Longitude
 
             End If
 
             'x_axis map
-            X_axis = CStr((7 + (CDbl(D_Longitude) * 0.6305555555555555) - 8.5) - 7)
+            X_axis = (7 + (D_Longitude * 0.6305555555555555) - 8.5) - 7
 
             ' The scales spread 180 degrees over 124 pixels and 360 over 227; latitude 0 and
             ' longitude 0 give about (105, 119).
-            Y_axis = CStr((60 + 6 + (CDbl(D_Lattitude) * 0.6888888888888889)) - 9)
+            Y_axis = (60 + 6 + (D_Lattitude * 0.6888888888888889)) - 9
 
 
             If Form1.Size.Height = 348 Or Form1.Size.Height = 268 Then
 
-                Form1.Label34.Location = New Point(CInt(X_axis), CInt(Y_axis))
+                Form1.Label34.Location = New Point(X_axis, Y_axis)
 
             Else
 
 
-                Form1.Label34.Location = New Point(CInt(CDbl(X_axis) * 2), CInt(CDbl(Y_axis) * 2))
+                Form1.Label34.Location = New Point(X_axis * 2, Y_axis * 2)
 
             End If
 

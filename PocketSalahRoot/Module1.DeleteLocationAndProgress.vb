@@ -112,7 +112,7 @@ Partial Module Module1
             ' two-letter AM/PM suffix. Option Strict Off lets these strings be used as numbers
             ' below.
             Day_Now = Now
-            Sp = CStr(Day_Now.IndexOf(" "))
+            Sp = Day_Now.IndexOf(" ")
 
 
             If Sp = -1 Then
@@ -122,14 +122,14 @@ Partial Module Module1
                 Day_Now = Day_Now.Substring(Sp)
             End If
 
-            Colon = CStr(Day_Now.IndexOf(":"))
+            Colon = Day_Now.IndexOf(":")
             H = Day_Now.Substring(0, Colon)
             Day_Now = Day_Now.Substring(Colon + 1)
 
-            Sp = CStr(Day_Now.IndexOf(":"))
+            Sp = Day_Now.IndexOf(":")
             M = Day_Now.Substring(0, Sp)
 
-            Sp = CStr(Day_Now.Length)
+            Sp = Day_Now.Length
             PM_AM = Day_Now.Substring(Sp - 2)
 
 
@@ -153,12 +153,12 @@ Partial Module Module1
 
             ' Each label must read like "5:07 AM", with the minutes ending at the space.
             Temp = Form1.Label8.Text
-            Sp = CStr(Temp.Length)
+            Sp = Temp.Length
             PM_AM = Temp.Substring(Sp - 2)
-            Colon = CStr(Temp.IndexOf(":"))
+            Colon = Temp.IndexOf(":")
             H = Temp.Substring(0, Colon)
             Temp = Temp.Substring(Colon + 1)
-            Sp = CStr(Temp.IndexOf(" "))
+            Sp = Temp.IndexOf(" ")
             M = Temp.Substring(0, Sp)
 
             If PM_AM = "AM" Then
@@ -180,12 +180,12 @@ Partial Module Module1
             End If
 
             Temp2 = Form1.Label9.Text
-            Sp = CStr(Temp2.Length)
+            Sp = Temp2.Length
             PM_AM = Temp2.Substring(Sp - 2)
-            Colon = CStr(Temp2.IndexOf(":"))
+            Colon = Temp2.IndexOf(":")
             H = Temp2.Substring(0, Colon)
             Temp2 = Temp2.Substring(Colon + 1)
-            Sp = CStr(Temp2.IndexOf(" "))
+            Sp = Temp2.IndexOf(" ")
             M = Temp2.Substring(0, Sp)
 
             If PM_AM = "AM" Then
@@ -207,12 +207,12 @@ Partial Module Module1
             End If
 
             Dim Temp3 = Form1.Label10.Text
-            Sp = CStr(Temp3.Length)
+            Sp = Temp3.Length
             PM_AM = Temp3.Substring(Sp - 2)
-            Colon = CStr(Temp3.IndexOf(":"))
+            Colon = Temp3.IndexOf(":")
             H = Temp3.Substring(0, Colon)
             Temp3 = Temp3.Substring(Colon + 1)
-            Sp = CStr(Temp3.IndexOf(" "))
+            Sp = Temp3.IndexOf(" ")
             M = Temp3.Substring(0, Sp)
 
             If PM_AM = "AM" Then
@@ -234,12 +234,12 @@ Partial Module Module1
             End If
 
             Asr_Time = Form1.Label11.Text
-            Sp = CStr(Asr_Time.Length)
+            Sp = Asr_Time.Length
             PM_AM = Asr_Time.Substring(Sp - 2)
-            Colon = CStr(Asr_Time.IndexOf(":"))
+            Colon = Asr_Time.IndexOf(":")
             H = Asr_Time.Substring(0, Colon)
             Asr_Time = Asr_Time.Substring(Colon + 1)
-            Sp = CStr(Asr_Time.IndexOf(" "))
+            Sp = Asr_Time.IndexOf(" ")
             M = Asr_Time.Substring(0, Sp)
 
             If PM_AM = "AM" Then
@@ -260,12 +260,12 @@ Partial Module Module1
             End If
 
             Maghrib_Time = Form1.Label12.Text
-            Sp = CStr(Maghrib_Time.Length)
+            Sp = Maghrib_Time.Length
             PM_AM = Maghrib_Time.Substring(Sp - 2)
-            Colon = CStr(Maghrib_Time.IndexOf(":"))
+            Colon = Maghrib_Time.IndexOf(":")
             H = Maghrib_Time.Substring(0, Colon)
             Maghrib_Time = Maghrib_Time.Substring(Colon + 1)
-            Sp = CStr(Maghrib_Time.IndexOf(" "))
+            Sp = Maghrib_Time.IndexOf(" ")
             M = Maghrib_Time.Substring(0, Sp)
 
             If PM_AM = "AM" Then
@@ -287,12 +287,12 @@ Partial Module Module1
 
 
             Isha_Time = Form1.Label13.Text
-            Sp = CStr(Isha_Time.Length)
+            Sp = Isha_Time.Length
             PM_AM = Isha_Time.Substring(Sp - 2)
-            Colon = CStr(Isha_Time.IndexOf(":"))
+            Colon = Isha_Time.IndexOf(":")
             H = Isha_Time.Substring(0, Colon)
             Isha_Time = Isha_Time.Substring(Colon + 1)
-            Sp = CStr(Isha_Time.IndexOf(" "))
+            Sp = Isha_Time.IndexOf(" ")
             M = Isha_Time.Substring(0, Sp)
 
             If PM_AM = "AM" Then
@@ -320,11 +320,11 @@ Partial Module Module1
                 ' A time later than Temp is taken as before midnight, and an earlier one as after
                 ' it.
                 If Val(Day_Now) > Val(Temp) Then
-                    PF = CInt((Day_Now - Isha_Time) * 100 / Division)
+                    PF = (Day_Now - Isha_Time) * 100 / Division
                 ElseIf Val(Day_Now) = Val(Temp) Then
                     PF = 100
                 Else
-                    PF = CInt((Day_Now + 24 - Isha_Time) * 100 / Division)
+                    PF = (Day_Now + 24 - Isha_Time) * 100 / Division
                 End If
 
             End If
@@ -333,27 +333,27 @@ Partial Module Module1
             ' to 0.
             If Form1.Label9.ForeColor = Color.Red Then
                 Dim Division As String = Temp2 - Temp
-                PF = CInt(Val(Day_Now - Temp) * 100 / Division)
+                PF = Val(Day_Now - Temp) * 100 / Division
             End If
 
             If Form1.Label10.ForeColor = Color.Red Then
                 Dim Division As String = Temp3 - Temp2
-                PF = CInt(Val(Day_Now - Temp2) * 100 / Division)
+                PF = Val(Day_Now - Temp2) * 100 / Division
             End If
 
             If Form1.Label11.ForeColor = Color.Red Then
                 Dim Division As String = Asr_Time - Temp3
-                PF = CInt(Val(Day_Now - Temp3) * 100 / Division)
+                PF = Val(Day_Now - Temp3) * 100 / Division
             End If
 
             If Form1.Label12.ForeColor = Color.Red Then
                 Dim Division As String = Maghrib_Time - Asr_Time
-                PF = CInt(Val(Day_Now - Asr_Time) * 100 / Division)
+                PF = Val(Day_Now - Asr_Time) * 100 / Division
             End If
 
             If Form1.Label13.ForeColor = Color.Red Then
                 Dim Division As String = Isha_Time - Maghrib_Time
-                PF = CInt(Val(Day_Now - Maghrib_Time) * 100 / Division)
+                PF = Val(Day_Now - Maghrib_Time) * 100 / Division
             End If
 
             ' Clamped to 0 to 100 so the value still fits the bar when the clock lies outside the
