@@ -305,15 +305,15 @@ Partial Module Module1
             ' longitude at 291, so both use the same sign convention in the formula.
             D_Longitude = Val(Form1.TextBox2.Text) * -1
 
-            ' This factor turns degrees into radians; 57.2727... at 311 is its reciprocal, so the
-            ' two must be changed together.
-            M_Lattitude = M_Lattitude * 0.01746031746031746
+            ' This factor turns degrees into radians; the factor that turns N back into degrees
+            ' below is its reciprocal, so the two must be changed together.
+            M_Lattitude = M_Lattitude * (22 / 7 / 180)
 
-            D_Lattitude = D_Lattitude * 0.01746031746031746
+            D_Lattitude = D_Lattitude * (22 / 7 / 180)
 
-            M_Longitude = M_Longitude * 0.01746031746031746
+            M_Longitude = M_Longitude * (22 / 7 / 180)
 
-            D_Longitude = D_Longitude * 0.01746031746031746
+            D_Longitude = D_Longitude * (22 / 7 / 180)
 
 
             ' Atan of this ratio only returns -90..90 degrees, so the quadrant is chosen
@@ -322,7 +322,7 @@ Partial Module Module1
 
             N = Math.Atan(N)
 
-            N = N * 57.27272727272727
+            N = N * (180 / (22 / 7))
 
             ' Rounds to two decimals, e.g. 258.437 becomes 258.44.
             N = Math.Round(N * 100) / 100
@@ -372,7 +372,7 @@ Partial Module Module1
 
             ' Turns the compass bearing, clockwise from north, into the standard angle
             ' counterclockwise from east, e.g. 90 gives 0, a point to the right of the centre.
-            N_degree = (90 - N) * 0.01746031746031746 ' STANDARD ANGLE 
+            N_degree = (90 - N) * (22 / 7 / 180) ' STANDARD ANGLE 
 
             X = 100
 

@@ -92,9 +92,8 @@ Partial Module Module1
             '---------------------------------------------------------------
             Dim B, Equation_of_Times As String
 
-            ' The constant is 2 * (22/7) / 364, the same pi approximation used for the degree and
-            ' radian conversions below.
-            B = 0.01726844583987441 * (Day_of_the_year - 81)
+            ' 22/7 is the same pi approximation used for the degree and radian conversions below.
+            B = 2 * (22 / 7) / 364 * (Day_of_the_year - 81)
             ' The bracket gives minutes and is negated before being added to Zuhr. On day 81, B =
             ' 0, so the bracket is -7.53 and 7.53 minutes (0.1255 h) are added.
             Equation_of_Times = (9.87 * Math.Sin(2 * B) - 7.53 * Math.Cos(B) - 1.5 * Math.Sin(B)) * (-1)
@@ -107,9 +106,9 @@ Partial Module Module1
             '---------------------------------------------------------------
             Dim A, Declination As String
 
-            ' The constant is 2 * (22/7) / 365. Day 1 gives A = 0. The series below returns the
+            ' Day 1 gives A = 0. The series below returns the
             ' declination in radians, so Math.Sin and Math.Cos take it directly.
-            A = 0.01722113502935421 * (Day_of_the_year - 1)
+            A = 2 * (22 / 7) / 365 * (Day_of_the_year - 1)
             Declination = 0.006918 - 0.399912 * Math.Cos(A) + 0.070257 * Math.Sin(A) - 0.006758 * Math.Cos(2 * A) + 0.000907 * Math.Sin(2 * A) - 0.002697 * Math.Cos(3 * A) + 0.00148 * Math.Sin(3 * A)
 
             'Converting from NORTH DECLINATION to SOUTHERN DECLINATION
@@ -124,7 +123,7 @@ Partial Module Module1
             '------------------------------------------------------------
             'Convert the Latitude from Degree Into radian
             '------------------------------------------------------------
-            Latitude = Latitude * 3.142857142857143 / 180
+            Latitude = Latitude * (22 / 7) / 180
 
             '------------------------------------------------------------
             'Set the Angle below Horizon for Fajr and Isha
@@ -158,21 +157,21 @@ Partial Module Module1
             'Note : The distance between the Sun Center and the horizon is the horizon dip + 0.8333 (Degree)
             'The diameter of the Sun 0f 32 minutes in arcs With regard To atmosphere.
 
-            Fajr_alt = Fajr_alt * 3.142857142857143 / 180
-            Isha_alt = Isha_alt * 3.142857142857143 / 180
+            Fajr_alt = Fajr_alt * (22 / 7) / 180
+            Isha_alt = Isha_alt * (22 / 7) / 180
             '-----------------------------------------------------------------------
             'Hour angles (in hours) of the Sun below the Horizon for Fajr and Isha
             '-----------------------------------------------------------------------
             Dim Fajr_Angle, Isha_Angle As String
 
             ' Hour angle from cos H = (-sin a - sin d sin phi) / (cos d cos phi). Multiplying by
-            ' 57.2727... (180 divided by 22/7) and dividing by 15 turns radians into hours. If the
+            ' 180 / (22 / 7) and dividing by 15 turns radians into hours. If the
             ' argument falls outside -1..1, Acos returns NaN, because the Sun never reaches that
             ' depression on that date.
-            Fajr_Angle = System.Math.Acos((-Math.Sin(Fajr_alt) - Math.Sin(Declination) * Math.Sin(Latitude)) / (Math.Cos(Declination) * Math.Cos(Latitude))) * 57.27272727272727 / 15
+            Fajr_Angle = System.Math.Acos((-Math.Sin(Fajr_alt) - Math.Sin(Declination) * Math.Sin(Latitude)) / (Math.Cos(Declination) * Math.Cos(Latitude))) * (180 / (22 / 7)) / 15
 
             ' Same formula with Isha_alt. The result is added to Zuhr further down.
-            Isha_Angle = System.Math.Acos((-Math.Sin(Isha_alt) - Math.Sin(Declination) * Math.Sin(Latitude)) / (Math.Cos(Declination) * Math.Cos(Latitude))) * 57.27272727272727 / 15
+            Isha_Angle = System.Math.Acos((-Math.Sin(Isha_alt) - Math.Sin(Declination) * Math.Sin(Latitude)) / (Math.Cos(Declination) * Math.Cos(Latitude))) * (180 / (22 / 7)) / 15
 
             'Calculate for the Zuhr time : derived from the Transit Formula
 
@@ -189,7 +188,7 @@ Partial Module Module1
 
             ' The target altitude is -0.8333 - 0.0347 * sqrt(Elevation) degrees, e.g. Elevation
             ' 100 gives -1.1803. Empty elevation text counts as 0, as Val reads it.
-            Horizon_Angle = System.Math.Acos((Math.Sin((-0.8333 - 0.0347 * Elevation ^ 0.5) * (3.142857142857143 / 180)) - Math.Sin(Declination) * Math.Sin(Latitude)) / (Math.Cos(Declination) * Math.Cos(Latitude))) * 57.27272727272727 / 15
+            Horizon_Angle = System.Math.Acos((Math.Sin((-0.8333 - 0.0347 * Elevation ^ 0.5) * (22 / 7 / 180)) - Math.Sin(Declination) * Math.Sin(Latitude)) / (Math.Cos(Declination) * Math.Cos(Latitude))) * (180 / (22 / 7)) / 15
 
             'Daylight saving : add one hour when the Selected Date is between
             'the Start Date and the End Date
@@ -230,7 +229,7 @@ Partial Module Module1
             Asr_alt = System.Math.Atan(ASR_shadow) + (2 * System.Math.Atan(1))
             ' Unlike the twilight angles, this numerator adds the sine rather than subtracting it,
             ' because the Asr altitude is above the horizon.
-            Asr_Angle = System.Math.Acos((Math.Sin(Asr_alt) - Math.Sin(Declination) * Math.Sin(Latitude)) / (Math.Cos(Declination) * Math.Cos(Latitude))) * 57.27272727272727 / 15
+            Asr_Angle = System.Math.Acos((Math.Sin(Asr_alt) - Math.Sin(Declination) * Math.Sin(Latitude)) / (Math.Cos(Declination) * Math.Cos(Latitude))) * (180 / (22 / 7)) / 15
 
             'Translate ZUHUR from Hour System Into 24 Hour System
             'First determine the Index of the Decimal Point of the Zuhr time
