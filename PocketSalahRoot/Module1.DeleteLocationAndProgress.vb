@@ -105,7 +105,7 @@ Partial Module Module1
     ''' </summary>
     Sub Progress_Par()
         Try
-            Dim Temp, Temp2, H, M, Colon, Sp, Day_Now, Asr_Time, Maghrib_Time, Isha_Time As String
+            Dim Fajr_Time, Sunrise_Time, H, M, Colon, Sp, Day_Now, Asr_Time, Maghrib_Time, Isha_Time As String
             Dim PM_AM As String
             Dim PF As Integer
             ' Relies on the current culture formatting Now as date, space, h:mm:ss and a
@@ -152,82 +152,82 @@ Partial Module Module1
             End If
 
             ' Each label must read like "5:07 AM", with the minutes ending at the space.
-            Temp = Form1.Label8.Text
-            Sp = Temp.Length
-            PM_AM = Temp.Substring(Sp - 2)
-            Colon = Temp.IndexOf(":")
-            H = Temp.Substring(0, Colon)
-            Temp = Temp.Substring(Colon + 1)
-            Sp = Temp.IndexOf(" ")
-            M = Temp.Substring(0, Sp)
+            Fajr_Time = Form1.Label8.Text
+            Sp = Fajr_Time.Length
+            PM_AM = Fajr_Time.Substring(Sp - 2)
+            Colon = Fajr_Time.IndexOf(":")
+            H = Fajr_Time.Substring(0, Colon)
+            Fajr_Time = Fajr_Time.Substring(Colon + 1)
+            Sp = Fajr_Time.IndexOf(" ")
+            M = Fajr_Time.Substring(0, Sp)
 
             If PM_AM = "AM" Then
                 If H = 12 Then
-                    Temp = M / 60
+                    Fajr_Time = M / 60
                 Else
-                    Temp = H + M / 60
+                    Fajr_Time = H + M / 60
                 End If
 
 
             Else
                 If H = 12 Then
-                    Temp = H + M / 60
+                    Fajr_Time = H + M / 60
                 Else
-                    Temp = H + 12 + M / 60
+                    Fajr_Time = H + 12 + M / 60
                 End If
 
 
             End If
 
-            Temp2 = Form1.Label9.Text
-            Sp = Temp2.Length
-            PM_AM = Temp2.Substring(Sp - 2)
-            Colon = Temp2.IndexOf(":")
-            H = Temp2.Substring(0, Colon)
-            Temp2 = Temp2.Substring(Colon + 1)
-            Sp = Temp2.IndexOf(" ")
-            M = Temp2.Substring(0, Sp)
+            Sunrise_Time = Form1.Label9.Text
+            Sp = Sunrise_Time.Length
+            PM_AM = Sunrise_Time.Substring(Sp - 2)
+            Colon = Sunrise_Time.IndexOf(":")
+            H = Sunrise_Time.Substring(0, Colon)
+            Sunrise_Time = Sunrise_Time.Substring(Colon + 1)
+            Sp = Sunrise_Time.IndexOf(" ")
+            M = Sunrise_Time.Substring(0, Sp)
 
             If PM_AM = "AM" Then
                 If H = 12 Then
-                    Temp2 = M / 60
+                    Sunrise_Time = M / 60
                 Else
-                    Temp2 = H + M / 60
+                    Sunrise_Time = H + M / 60
                 End If
 
 
             Else
                 If H = 12 Then
-                    Temp2 = H + M / 60
+                    Sunrise_Time = H + M / 60
                 Else
-                    Temp2 = H + 12 + M / 60
+                    Sunrise_Time = H + 12 + M / 60
                 End If
 
 
             End If
 
-            Dim Temp3 = Form1.Label10.Text
-            Sp = Temp3.Length
-            PM_AM = Temp3.Substring(Sp - 2)
-            Colon = Temp3.IndexOf(":")
-            H = Temp3.Substring(0, Colon)
-            Temp3 = Temp3.Substring(Colon + 1)
-            Sp = Temp3.IndexOf(" ")
-            M = Temp3.Substring(0, Sp)
+            Dim Zuhr_Time = Form1.Label10.Text
+            Sp = Zuhr_Time.Length
+            PM_AM = Zuhr_Time.Substring(Sp - 2)
+            Colon = Zuhr_Time.IndexOf(":")
+            H = Zuhr_Time.Substring(0, Colon)
+            Zuhr_Time = Zuhr_Time.Substring(Colon + 1)
+            Sp = Zuhr_Time.IndexOf(" ")
+            M = Zuhr_Time.Substring(0, Sp)
 
             If PM_AM = "AM" Then
                 If H = 12 Then
-                    Temp3 = M / 60
+                    Zuhr_Time = M / 60
                 Else
-                    Temp3 = H + M / 60
+                    Zuhr_Time = H + M / 60
                 End If
 
 
             Else
                 If H = 12 Then
-                    Temp3 = H + M / 60
+                    Zuhr_Time = H + M / 60
                 Else
-                    Temp3 = H + 12 + M / 60
+                    Zuhr_Time = H + 12 + M / 60
                 End If
 
 
@@ -312,16 +312,15 @@ Partial Module Module1
 
             End If
 
-            ' The period from Isha to the Label8 time crosses midnight, so its length is 24 - Isha
-            ' + Temp. With Isha at 21.0 and Temp at 5.0 the period is 8 hours, and at 3.0 the bar
-            ' shows (3 + 24 - 21) * 100 / 8 = 75.
+            ' The period from Isha to Fajr crosses midnight, so its length is 24 - Isha + Fajr.
+            ' With Isha at 21.0 and Fajr at 5.0 the period is 8 hours, and at 3.0 the bar shows
+            ' (3 + 24 - 21) * 100 / 8 = 75.
             If Form1.Label8.ForeColor = Color.Red Then
-                Dim Division As String = 24 - Isha_Time + Temp
-                ' A time later than Temp is taken as before midnight, and an earlier one as after
-                ' it.
-                If Val(Day_Now) > Val(Temp) Then
+                Dim Division As String = 24 - Isha_Time + Fajr_Time
+                ' A time later than Fajr is taken as before midnight, and an earlier one as after it.
+                If Val(Day_Now) > Val(Fajr_Time) Then
                     PF = (Day_Now - Isha_Time) * 100 / Division
-                ElseIf Val(Day_Now) = Val(Temp) Then
+                ElseIf Val(Day_Now) = Val(Fajr_Time) Then
                     PF = 100
                 Else
                     PF = (Day_Now + 24 - Isha_Time) * 100 / Division
@@ -332,18 +331,18 @@ Partial Module Module1
             ' If more than one label is red, the last check wins. If none is red, the bar is set
             ' to 0.
             If Form1.Label9.ForeColor = Color.Red Then
-                Dim Division As String = Temp2 - Temp
-                PF = Val(Day_Now - Temp) * 100 / Division
+                Dim Division As String = Sunrise_Time - Fajr_Time
+                PF = Val(Day_Now - Fajr_Time) * 100 / Division
             End If
 
             If Form1.Label10.ForeColor = Color.Red Then
-                Dim Division As String = Temp3 - Temp2
-                PF = Val(Day_Now - Temp2) * 100 / Division
+                Dim Division As String = Zuhr_Time - Sunrise_Time
+                PF = Val(Day_Now - Sunrise_Time) * 100 / Division
             End If
 
             If Form1.Label11.ForeColor = Color.Red Then
-                Dim Division As String = Asr_Time - Temp3
-                PF = Val(Day_Now - Temp3) * 100 / Division
+                Dim Division As String = Asr_Time - Zuhr_Time
+                PF = Val(Day_Now - Zuhr_Time) * 100 / Division
             End If
 
             If Form1.Label12.ForeColor = Color.Red Then
