@@ -469,7 +469,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub picColorKey_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBox23.Paint
+    Private Sub PictureBox23_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBox23.Paint
         Try
 
             Dim X1 As String
@@ -494,8 +494,8 @@ Partial Public Class Form1
             X1 = Sin(AngleInRadians) * Ray
             Y1 = Cos(AngleInRadians) * Ray
 
-            X2 = CDbl(40) + X1
-            Y2 = CDbl(40) - Y1
+            X2 = 40 + X1
+            Y2 = 40 - Y1
 
             Dim canvas As Graphics = e.Graphics
 
