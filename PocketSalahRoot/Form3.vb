@@ -252,9 +252,9 @@ Public Class Form3
             cde = SerialIn.IndexOf(",")
             ' After skipping time, status, latitude, N/S, longitude and E/W, this seventh field is
             ' speed over ground in knots.
-            Dim DataKph As String = SerialIn.Substring(0, cde)
+            Dim DataKnots As String = SerialIn.Substring(0, cde)
             SerialIn = SerialIn.Substring(cde + 1)
-            If DataKph = "" Then
+            If DataKnots = "" Then
                 Label3.Text = "******"
                 Label3.ForeColor = Color.Black
                 Button3.ForeColor = Color.Black
@@ -262,9 +262,9 @@ Public Class Form3
                 If Button3.Text = "km/h" Then
                     ' Knots are converted and rounded to 2 decimals. For example 5.4 knots gives
                     ' 5.4 × 1.852 × 100 = 1000.08, CLng gives 1000, so 10 km/h. In mph it is 6.21.
-                    Label3.Text = CLng(DataKph * 1.852 * 100) / 100
+                    Label3.Text = CLng(DataKnots * 1.852 * 100) / 100
                 Else
-                    Label3.Text = CLng(DataKph * 1.15077945 * 100) / 100
+                    Label3.Text = CLng(DataKnots * 1.15077945 * 100) / 100
                 End If
                 Label3.ForeColor = Color.Red
                 Button3.ForeColor = Color.Red
