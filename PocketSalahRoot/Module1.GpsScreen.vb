@@ -151,12 +151,12 @@ Partial Module Module1
 
 
                 'Calculating Latitude From NMEA Data
-                Dim LNG_A1 As String
-                Dim LNG_B1 As String
+                Dim LAT_A1 As String
+                Dim LAT_B1 As String
                 ' Latitude has two degree digits and longitude three. The rest is minutes, divided
                 ' by 60. Example: "4807.038" gives 48 + 7.038/60 = 48.1173.
-                LNG_A1 = C3.Substring(0, 2)
-                LNG_B1 = C3.Substring(2, E13 - 2)
+                LAT_A1 = C3.Substring(0, 2)
+                LAT_B1 = C3.Substring(2, E13 - 2)
 
                 'Calculating Longitude From NMEA Data
                 Dim LNG_A2 As String
@@ -170,9 +170,9 @@ Partial Module Module1
                 ' Any hemisphere letter other than N or E, including an empty field, gives a
                 ' negative value.
                 If (C4 = "N") Then
-                    Latitude_Value = Val(LNG_A1) + Val(LNG_B1) / 60
+                    Latitude_Value = Val(LAT_A1) + Val(LAT_B1) / 60
                 Else
-                    Latitude_Value = (Val(LNG_A1) + Val(LNG_B1) / 60) * -1
+                    Latitude_Value = (Val(LAT_A1) + Val(LAT_B1) / 60) * -1
                 End If
 
                 If (C6 = "E") Then
